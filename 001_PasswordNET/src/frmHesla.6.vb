@@ -1,0 +1,210 @@
+#Region " Imports "
+
+Imports System.IO
+Imports Microsoft.Win32
+Imports System.Drawing.Printing
+
+#End Region
+
+Partial Public Class frmHesla
+    Inherits System.Windows.Forms.Form
+
+#Region " Událost Activated "
+
+    Private Sub frmHesla_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+
+        ' Activated fires on every return of focus, including after each modal dialog below
+        ' closes. The flag is set before any dialog opens, so this setup runs only once.
+        If NacteniNastaveni = False Then
+
+            Dim i As Integer
+            Dim pstrTemp() As String
+            Dim pstrStartup As String
+            Dim pstrFile As String
+
+            NacteniNastaveni = True
+
+            LoadAppConfig()
+
+            ' Split with no delimiter cuts on spaces. Six column widths are expected, e.g. "120
+            ' 150 100 80 100 100".
+            Dim pvarListView As Object = Split(Settings.ListView)
+
+            Try
+                With lvwZaznamy.Columns
+                    i = CInt(pvarListView(0))
+                    .Add("Popis", i, HorizontalAlignment.Left)
+                    i = CInt(pvarListView(1))
+                    .Add("Server/Aplikace pro přihlášení", i, HorizontalAlignment.Left)
+                    i = CInt(pvarListView(2))
+                    .Add("Přihlašovací jméno", i, HorizontalAlignment.Left)
+                    i = CInt(pvarListView(3))
+                    .Add("Heslo", i, HorizontalAlignment.Left)
+                    i = CInt(pvarListView(4))
+                    .Add("Poznámka 1", i, HorizontalAlignment.Left)
+                    i = CInt(pvarListView(5))
+                    .Add("Poznámka 2", i, HorizontalAlignment.Left)
+
+                    .Add("Platnost hesla do", 100, HorizontalAlignment.Left)
+                End With
+            Catch ex As Exception
+                MessageBox.Show("Chyba v nastavení aplikace." & vbCr & vbLf & vbCr & vbLf & "Kód chyby: ELVC02" & vbCr & vbLf & "Popis chyby: " & ex.Message, "Password.NET", MessageBoxButtons.OK, MessageBoxIcon.Stop)
+
+                With lvwZaznamy.Columns
+                    .Clear()
+                    .Add("Popis", 100, HorizontalAlignment.Left)
+                    .Add("Server/Aplikace pro přihlášení", 100, HorizontalAlignment.Left)
+                    .Add("Přihlašovací jméno", 100, HorizontalAlignment.Left)
+                    .Add("Heslo", 100, HorizontalAlignment.Left)
+                    .Add("Poznámka 1", 100, HorizontalAlignment.Left)
+                    .Add("Poznámka 2", 100, HorizontalAlignment.Left)
+
+                    .Add("Platnost hesla do", 100, HorizontalAlignment.Left)
+                End With
+            End Try
+
+            Try
+                ' A value that is not numeric or lies outside the splitter's allowed range throws.
+                ' The splitter then keeps its designer position.
+                SplitContainer.SplitterDistance = CInt(Settings.SplitterDistance)
+            Catch ex As Exception
+                MessageBox.Show("Chyba v nastavení aplikace." & vbCr & vbLf & vbCr & vbLf & "Kód chyby: ESDT02" & vbCr & vbLf & "Popis chyby: " & ex.Message, "Password.NET", MessageBoxButtons.OK, MessageBoxIcon.Stop)
+            End Try
+
+            Dim pPrinterSettings As New PrinterSettings
+
+            ' A new PrinterSettings reports the default printer, so the tooltip names it.
+            tsbTisk.ToolTipText = "Tisk (" & pPrinterSettings.PrinterName & ")"
+
+            'Párování z příkazové řádky
+            pstrStartup = Environment.CommandLine
+            pstrFile = ""
+
+            If Len(pstrStartup) Then
+
+                ' Splitting on quote-space and then stripping quotes turns
+                ' "C:\app\Password.NET.exe" "D:\a.crpf" into C:\app\Password.NET.exe and
+                ' D:\a.crpf. The last argument ending in .crpf or .xml wins, and the extension
+                ' match is case-sensitive.
+                pstrTemp = Split(pstrStartup, """ ")
+                For i = 0 To pstrTemp.Length - 1
+
+                    pstrTemp(i) = Replace(pstrTemp(i), """", "")
+
+                    If Path.GetExtension(pstrTemp(i)) = ".crpf" _
+                    Or Path.GetExtension(pstrTemp(i)) = ".xml" Then
+                        pstrFile = pstrTemp(i)
+                    End If
+
+                    Application.DoEvents()
+                Next
+
+                ' With no matching argument, pstrFile stays empty and File.Exists returns False,
+                ' so nothing opens.
+                If File.Exists(pstrFile) Then
+                    Me.Show()
+                    pStrHeslaFileName = pstrFile
+                    OtevreniLoad = True
+                    OtevreniSouboru(pstrFile)
+                    OtevreniLoad = False
+                    Me.TopMost = False
+                End If
+
+            End If
+
+            Me.Text = frmOknoText
+            Me.Show()
+
+            If Settings.ShowNotice = 1 Then
+                Dim frmD As New dlgUpozorneni
+
+                frmD.Owner = Me
+                frmD.ShowDialog()
+                frmD.Close()
+            End If
+
+            If Settings.ShowTip = 1 Then
+                Dim frmD As New dlgTipOfTheDay
+
+                frmD.Owner = Me
+                frmD.ShowDialog()
+                frmD.Close()
+            End If
+
+            Dim pDate As New DateTime
+
+            ' The due date is the stored week plus UpdateWeeks * 7 days. For example, a week of
+            ' the 1st and 2 weeks gives the 15th, and on or after that date the dialog shows even
+            ' when CheckUpdate is 0.
+            pDate = Settings.UpdateWeek
+            pDate = pDate.AddDays(7 * Settings.UpdateWeeks)
+
+            If Settings.CheckUpdate = 1 Or pDate <= Date.Now.Date Then
+                Dim pFrmD As New dlgAktualizace
+
+                pFrmD.Owner = Me
+                pFrmD.ShowDialog()
+                pFrmD.Close()
+            End If
+
+            If Settings.ShowFloatingWindow = 1 Then
+                'Je potřeba mít vykreslen handler, takže to je napsané takto.
+
+                OknoShow = True
+                My.Forms.frmOkno.Show()
+                OknoShow = False
+
+                tsmZobrazitPlujiciOkno.Checked = True
+                tsmNotifyIconZobrazitPlujiciOkno.Checked = True
+            Else
+                tsmZobrazitPlujiciOkno.Checked = False
+                tsmNotifyIconZobrazitPlujiciOkno.Checked = False
+            End If
+
+            ' Nastaví asociaci.
+            If Settings.CheckAssociation = 1 Then
+                Dim pkRegKey As RegistryKey
+
+                ' Otevře klíč.
+                pkRegKey = Registry.ClassesRoot.OpenSubKey(".crpf\shell\open\command", True)
+
+                Try
+                    ' Or evaluates both sides, so a missing key makes GetValue throw. The Catch
+                    ' then offers the same association prompt. The expected value is
+                    ' "<StartupPath>\Password.NET.exe" "%1".
+                    If pkRegKey Is Nothing Or pkRegKey.GetValue("", "") <> """" & Application.StartupPath & "\Password.NET.exe"" ""%1""" Then
+                        Dim pRslt As DialogResult
+                        pRslt = MessageBox.Show("Není nastavena asociace s .crpf soubory." & vbCr & vbLf & vbCr & vbLf & "Chcete provést asociaci?", "Password.NET", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+                        If pRslt = Windows.Forms.DialogResult.Yes Then
+                            FileAssociation()
+                        End If
+                    End If
+                Catch ex As Exception
+                    Dim pRslt As DialogResult
+                    pRslt = MessageBox.Show("Není nastavena asociace s .crpf soubory." & vbCr & vbLf & vbCr & vbLf & "Chcete provést asociaci?", "Password.NET", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+                    If pRslt = Windows.Forms.DialogResult.Yes Then
+                        FileAssociation()
+                    End If
+                End Try
+            End If
+
+            ' Zmenši, pokud je nastaveno.
+            If Settings.ShowWindowAfterStart = 0 Then
+                'It's not Me.Visible = False, in case that form is minimized to tray and then user wants to run 
+                'a new instance. In that case Form_Load event is raised and if this option is chosen, form should 
+                'be minimized only and not shown. This is shown when setting parameter "MinimizeToTray" to True.
+
+                Me.WindowState = FormWindowState.Minimized
+
+                ' Hiding from the taskbar applies only with tray minimizing; otherwise the
+                ' minimized window stays on the taskbar.
+                If Settings.MinToTray = 1 Then
+                    Me.ShowInTaskbar = False
+                End If
+            End If
+        End If
+    End Sub
+
+#End Region
+
+End Class

@@ -132,7 +132,7 @@ Partial Public Class frmHesla
 
     Private Sub NajítHesloToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NajítHesloToolStripMenuItem1.Click
         BezpecnostniLimit = Settings.LockSec
-        Dim dlgSrch As New dlgFindPassword
+        Dim dlgSrch As New dlgFind
         dlgSrch.Owner = Me
         ' The dialog is modal. Close runs only after the user dismisses it.
         dlgSrch.ShowDialog()

@@ -5,6 +5,8 @@ Partial Public Class frmHesla
 
 #Region "Deklarace"
 
+    Private Const strChybaUlozeniSouboru As String = "Chyba v ukládání souboru."
+
 #End Region
 
 #Region "Kategoie trvalé"

@@ -207,4 +207,70 @@ Partial Public Class frmHesla
 
 #End Region
 
+#Region " Načtení nastavení "
+
+    Private Sub LoadAppConfig()
+        mApp = New ReadySolution.AppConfig
+        mApp.Load()
+
+        With mApp.ConfigItems
+            Settings.ScreenPos = .Item("ScreenPos").Value
+            Settings.FloatingWindowPos = .Item("FloatingWindowPos").Value
+            Settings.AlwaysClose = .Item("AlwaysClose").Value
+            Settings.ShowWindowAfterStart = .Item("ShowWindowAfterStart").Value
+            Settings.ShowInTaskBar = .Item("ShowInTaskBar").Value
+            Settings.ExpandGroupsAfterOpenFile = .Item("ExpandGroupsAfterOpenFile").Value
+            Settings.GeneratePasswordAutomaticaly = .Item("GeneratePasswordAutomaticaly").Value
+            Settings.MinToTray = .Item("MinToTray").Value
+            Settings.ShowTrayIcon = .Item("ShowTrayIcon").Value
+            Settings.ActivationAfterClick = .Item("ActivationAfterClick").Value
+            Settings.CloseToTray = .Item("CloseToTray").Value
+            Settings.RunAfterStart = .Item("RunAfterStart").Value
+            Settings.FileAfterStart = .Item("FileAfterStart").Value
+            Settings.CheckAssociation = .Item("CheckAssociation").Value
+            Settings.ClearClipboard2Min = .Item("ClearClipboard2Min").Value
+            Settings.ClearClipboardOnExit = .Item("ClearClipboardOnExit").Value
+            Settings.LockSec = .Item("LockSec").Value
+            Settings.ShowPasswordExpirationDay = .Item("ShowPasswordExpirationDay").Value
+            Settings.CheckUpdate = .Item("CheckUpdate").Value
+            Settings.UpdateWeeks = .Item("UpdateWeeks").Value
+            Settings.UpdateWeek = .Item("UpdateWeek").Value
+            Settings.ShowFloatingWindow = .Item("ShowFloatingWindow").Value
+            Settings.FloatingWindowOpacity = .Item("FloatingWindowOpacity").Value
+            Settings.ListView = .Item("ListView").Value
+            Settings.SplitterDistance = .Item("SplitterDistance").Value
+            Settings.ShowNotice = .Item("ShowNotice").Value
+            Settings.ShowTip = .Item("ShowTip").Value
+            Settings.ShowPassword = .Item("ShowPassword").Value
+
+            tsmNastrojovaLista.Checked = (.Item("ShowToolStrip").Value = "1")
+            tlsNabidka.Visible = tsmNastrojovaLista.Checked
+            tsmStavovyRadek.Checked = (.Item("ShowStatusStrip").Value = "1")
+            stsNabidka.Visible = tsmStavovyRadek.Checked
+        End With
+
+        If mApp.ConfigItems("ShowDetails").Value = "1" Then
+            lvwZaznamy.View = View.Details
+        Else
+            lvwZaznamy.View = View.LargeIcon
+        End If
+        tsmZobrazitDetaily.Checked = (lvwZaznamy.View = View.Details)
+        tsmZaznamyZobrazitDetaily.Checked = tsmZobrazitDetaily.Checked
+
+        tsmZobrazitHesla.Checked = (Settings.ShowPassword = 1)
+        tsmZaznamyZobrazitHesla.Checked = tsmZobrazitHesla.Checked
+        tsbZobrazitHesla.Checked = tsmZobrazitHesla.Checked
+
+        NotifyIcon.Visible = (Settings.ShowTrayIcon = 1)
+        ShowInTaskbar = (Settings.ShowInTaskBar = 1)
+
+        ' ScreenPos holds "left top width height", as FloatingWindowPos does for frmOkno.
+        Dim Atributy() As String = Split(Settings.ScreenPos, " ")
+        SetBounds(Atributy(0), Atributy(1), Atributy(2), Atributy(3))
+
+        BezpecnostniLimit = Settings.LockSec
+    End Sub
+
+#End Region
+
 End Class

@@ -9,27 +9,6 @@ Partial Public Class frmHesla
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Field order follows the Win32 SHELLEXECUTEINFO structure, so it must not be reordered.
-    ''' cbSize has to hold the marshalled size of this structure before it is passed to the API.
-    ''' </summary>
-    Private Structure SHELLEXECUTEINFO
-        Dim cbSize As Integer
-        Dim fMask As Integer
-        Dim hwnd As Integer
-        Dim lpVerb As String
-        Dim lpFile As String
-        Dim lpParameters As String
-        Dim lpDirectory As String
-        Dim nShow As Integer
-        Dim hInstApp As Integer
-        Dim lpIDList As Integer
-        Dim lpClass As String
-        Dim hkeyClass As Integer
-        Dim dwHotKey As Integer
-        Dim hIcon As Integer
-        Dim hProcess As Integer
-    End Structure
-    ''' <summary>
     ''' Sorts list view rows by the text of one subitem. Both rows must have at least col + 1
     ''' subitems, or the indexer throws.
     ''' </summary>
@@ -60,7 +39,6 @@ Partial Public Class frmHesla
         End Function 'Compare
 
     End Class 'ListViewItemComparer
-    Private Declare Function GetAsyncKeyState Lib "user32" (ByVal vKey As Integer) As Short
     ''' <summary>
     ''' One tick counts as one second: the counters are shown as minutes:seconds. The backup
     ''' countdown and the lock only run for an open, unlocked .crpf file.

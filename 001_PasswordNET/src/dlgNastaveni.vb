@@ -143,8 +143,9 @@ Public Class dlgNastaveni
         txtUpdateWeeks_Validating(sender, New CancelEventArgs)
         For i As Byte = 0 To TabControl1.TabPages.Count - 1
             ' Only direct children of each tab page are scanned. A validated control placed inside
-            ' a group box would not block saving.
-            For Each objekt In TabControl1.TabPages(i).Controls
+            ' a group box would not block saving. The children are copied first: Mono's GetError
+            ' adds a control to the page for each control it is asked about.
+            For Each objekt In TabControl1.TabPages(i).Controls.Cast(Of Control)().ToArray()
                 If ErrorProvider.GetError(objekt) <> "" Then
                     nastavilChybu = True
                 End If
@@ -230,7 +231,8 @@ Public Class dlgNastaveni
                 Settings.RunAfterStart = 0
                 'Nespouštět po startu.
                 Dim startAfterWindowsStartupKey As RegistryKey = Nothing
-                startAfterWindowsStartupKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True)
+                ' CreateSubKey also opens the key where the registry (Mono's) does not have it yet.
+                startAfterWindowsStartupKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run")
                 ' With False, a missing value does not raise an error.
                 startAfterWindowsStartupKey.DeleteValue("Password.NET", False)
 

@@ -207,6 +207,71 @@ Partial Public Class frmHesla
 
 #End Region
 
+#Region " Okno a konec "
+
+    ''' <summary>
+    ''' Set by Konec (menu and tray), so that closing ends the program instead of hiding it.
+    ''' </summary>
+    Private KonecProgramu As Boolean
+
+    Private Sub frmHesla_Move(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Move, Me.Resize
+        ' ScreenPos keeps "left top width height", as frmOkno keeps FloatingWindowPos.
+        If WindowState = FormWindowState.Normal Then
+            Settings.ScreenPos = Left & " " & Top & " " & Width & " " & Height
+        ElseIf WindowState = FormWindowState.Minimized And Settings.MinToTray = 1 Then
+            ShowInTaskbar = False
+        End If
+    End Sub
+
+    Private Sub tsmKonec_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmKonec.Click, tsmNotifyIconKonec.Click
+        KonecProgramu = True
+        Close()
+        KonecProgramu = False
+    End Sub
+
+    Private Sub tsmNotifyIconZobrazitOknoProgramu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmNotifyIconZobrazitOknoProgramu.Click
+        BezpecnostniLimit = Settings.LockSec
+        Show()
+        If WindowState = FormWindowState.Minimized Then WindowState = FormWindowState.Normal
+        ShowInTaskbar = (Settings.ShowInTaskBar = 1)
+        Activate()
+    End Sub
+
+    Private Sub frmHesla_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        ' Closing the window only hides it to the tray when CloseToTray is set, and while the
+        ' floating window is shown unless AlwaysClose is set.
+        If Not KonecProgramu And e.CloseReason = CloseReason.UserClosing Then
+            If Settings.CloseToTray = 1 Or (Settings.ShowFloatingWindow = 1 And Settings.AlwaysClose = 0) Then
+                e.Cancel = True
+                Hide()
+                Exit Sub
+            End If
+        End If
+
+        If Ulozeno = False Then
+            Select Case MessageBox.Show("Obsah souboru se změnil." & vbNewLine & vbNewLine & "Chcete změny uložit?", "Password.NET", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
+                Case Windows.Forms.DialogResult.Yes
+                    ' Mode 5 cancels the closing when the save fails.
+                    UlozeniSouboru(5, "", e)
+                    If e.Cancel Then Exit Sub
+                Case Windows.Forms.DialogResult.Cancel
+                    e.Cancel = True
+                    Exit Sub
+            End Select
+        End If
+
+        If Settings.ClearClipboardOnExit = 1 Then
+            Try
+                Clipboard.Clear()
+            Catch ex As Exception
+            End Try
+        End If
+
+        mApp.Save()
+    End Sub
+
+#End Region
+
 #Region " Načtení nastavení "
 
     Private Sub LoadAppConfig()

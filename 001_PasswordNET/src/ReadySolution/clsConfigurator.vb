@@ -135,7 +135,7 @@ Public Class AppConfig
         mCI.Add(New ConfigItem("SplitterDistance", Settings.SplitterDistance))
         mCI.Add(New ConfigItem("ShowNotice", Settings.ShowNotice))
         mCI.Add(New ConfigItem("ShowTip", Settings.ShowTip))
-        mCI.Add(New ConfigItem("ShowPassword", Settings.ShowTip))
+        mCI.Add(New ConfigItem("ShowPassword", Settings.ShowPassword))
 
         Try
             doc.Load(domainInfo.SetupInformation.ConfigurationFile)

@@ -1,28 +1,10 @@
-''' <summary>
-''' Each program is started as README starts it (mono, MONO_IOMAP=all, the X display of the test
-''' run) and must come up to its window.
-''' </summary>
+''' <summary>Each program comes up to its window from its own start code.</summary>
 Public Class Spusteni
 
-    Private Shared Function Okno(program As String, argumenty As String, titulek As String) As Boolean
-        Dim info As New ProcessStartInfo("mono", """" & program & """ " & argumenty)
-        info.UseShellExecute = False
-        info.WorkingDirectory = Path.GetDirectoryName(program)
-        info.EnvironmentVariables("MONO_IOMAP") = "all"
-        Using proces As Process = Process.Start(info)
+    Private Shared Function Okno(program As String, titulek As String) As String
+        Using proces As Process = Spustit(program)
             Try
-                For i As Integer = 1 To 60
-                    Threading.Thread.Sleep(500)
-                    Dim hledani As New ProcessStartInfo("xdotool", "search --name """ & titulek & """")
-                    hledani.UseShellExecute = False
-                    hledani.RedirectStandardOutput = True
-                    Using xdotool As Process = Process.Start(hledani)
-                        Dim okna As String = xdotool.StandardOutput.ReadToEnd()
-                        xdotool.WaitForExit()
-                        If okna.Trim() <> "" Then Return True
-                    End Using
-                Next
-                Return False
+                Return CekejNaOkno(titulek)
             Finally
                 If Not proces.HasExited Then proces.Kill()
             End Try
@@ -31,17 +13,17 @@ Public Class Spusteni
 
     <Fact>
     Public Sub HlavniOknoPoUvodniObrazovce()
-        Assert.True(Okno(Path.Combine(Program.Slozka, "Password.NET.exe"), "", "Password.NET - Neregistrovan"))
+        Assert.NotEqual("", Okno("Password.NET.exe", "Password.NET - Neregistrovan"))
     End Sub
 
     <Fact>
     Public Sub OknoNapovedy()
-        Assert.True(Okno(Path.Combine(Program.Slozka, "Help", "Password.NET Help.exe"), "", "k programu Password.NET"))
+        Assert.NotEqual("", Okno("Help/Password.NET Help.exe", "k programu Password.NET"))
     End Sub
 
     <Fact>
     Public Sub OknoOdinstalace()
-        Assert.True(Okno(Path.Combine(Program.Slozka, "Password.NET Uninstall.exe"), "", "Odinstalace Password.NET"))
+        Assert.NotEqual("", Okno("Password.NET Uninstall.exe", "Odinstalace Password.NET"))
     End Sub
 
 End Class

@@ -73,7 +73,7 @@ UlozeniPuvodnihoSouboruChyba2:
         Dim SEI As New SHELLEXECUTEINFO
 
         ' ShellExecuteEx requires cbSize to hold the size of the structure.
-        SEI.cbSize = Len(SEI)
+        SEI.cbSize = Runtime.InteropServices.Marshal.SizeOf(SEI)
         SEI.fMask = &H44C
         SEI.hwnd = Me.Handle.ToInt32()
         ' The "properties" verb opens the shell's property sheet for the current file.

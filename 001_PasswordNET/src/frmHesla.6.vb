@@ -77,7 +77,9 @@ Partial Public Class frmHesla
             tsbTisk.ToolTipText = "Tisk (" & pPrinterSettings.PrinterName & ")"
 
             'Párování z příkazové řádky
-            pstrStartup = Environment.CommandLine
+            ' Every argument quoted, as Windows starts the program through the .crpf association;
+            ' Mono's Environment.CommandLine quotes only arguments with spaces.
+            pstrStartup = """" & Join(Environment.GetCommandLineArgs(), """ """) & """"
             pstrFile = ""
 
             If Len(pstrStartup) Then

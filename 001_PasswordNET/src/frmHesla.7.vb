@@ -115,7 +115,15 @@ Partial Public Class frmHesla
       BezpecnostniLimit = Settings.LockSec
 
       dlgPrintPreview.Document = prnDocument
+      NahledTisku()
+   End Sub
+
+   '--- Mono's preview leaves its own print controller on the document; printing after a
+   '--- preview must go to the printer again.
+   Private Sub NahledTisku()
+      Dim tisk As PrintController = prnDocument.PrintController
       dlgPrintPreview.ShowDialog()
+      prnDocument.PrintController = tisk
    End Sub
 
    '--- Získání vlastností papíru
@@ -169,8 +177,76 @@ Partial Public Class frmHesla
          prnDocument.DefaultPageSettings = dlgPageSetup.PageSettings
 
          dlgPrintPreview.Document = prnDocument
-         dlgPrintPreview.ShowDialog()
+         NahledTisku()
       End If
+   End Sub
+
+   '--- Tisk z nabídky Soubor: dialog tisku a tisk po OK
+   Private Sub tsmTisk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmTisk.Click
+      BezpecnostniLimit = Settings.LockSec
+
+      dlgPrint.Document = prnDocument
+      If dlgPrint.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+         prnDocument.Print()
+      End If
+   End Sub
+
+   '--- Tisk jedné strany záznamů
+   Private Sub prnDocument_PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs) Handles prnDocument.PrintPage
+      Dim pismo As New Font("Arial", 10)
+      Dim tucne As New Font("Arial", 10, FontStyle.Bold)
+      Dim vyska As Single = pismo.GetHeight(e.Graphics)
+      Dim x As Single = e.MarginBounds.Left
+
+      ' ist is the next record to print (from 1); jst counts the records on this page, and rS is
+      ' the height reached on it.
+      mPage += 1
+      If ist = 0 Then ist = 1
+      jst = 0
+      rS = e.MarginBounds.Top
+
+      Do While ist <= cColHesla.Count
+         ' A record with its category heading takes at most nine lines; it goes to the next page
+         ' when it does not fit, unless the page is still empty.
+         If jst > 0 And rS + 9 * vyska > e.MarginBounds.Bottom Then Exit Do
+
+         If cColHesla(ist).Typ <> Typ Then
+            Typ = cColHesla(ist).Typ
+            e.Graphics.DrawString("Kategorie: " & Typ, tucne, Brushes.Black, x, rS)
+            rS += vyska
+         End If
+         e.Graphics.DrawString(cColHesla(ist).Popis, tucne, Brushes.Black, x, rS)
+         rS += vyska
+         For Each radek As String In New String() { _
+            "Server/Aplikace pro přihlášení: " & cColHesla(ist).Stranka, _
+            "Přihlašovací jméno: " & cColHesla(ist).Login, _
+            "Heslo: " & TvorbaHesla(cColHesla(ist).Password), _
+            "Poznámka 1: " & cColHesla(ist).Udaj1, _
+            "Poznámka 2: " & cColHesla(ist).Udaj2}
+            e.Graphics.DrawString(radek, pismo, Brushes.Black, x + 20, rS)
+            rS += vyska
+         Next
+         If cColHesla(ist).PlatnostDo <> 0 Then
+            e.Graphics.DrawString("Platnost hesla do: " & Date.FromBinary(cColHesla(ist).PlatnostDo).ToShortDateString(), pismo, Brushes.Black, x + 20, rS)
+            rS += vyska
+         End If
+         rS += vyska
+
+         ist += 1S
+         jst += 1S
+      Loop
+
+      e.Graphics.DrawString("Strana " & mPage, pismo, Brushes.Black, x, e.MarginBounds.Bottom + vyska)
+
+      e.HasMorePages = ist <= cColHesla.Count
+   End Sub
+
+   '--- Každý náhled a tisk začíná dokument od první strany
+   Private Sub prnDocument_BeginPrint(ByVal sender As Object, ByVal e As PrintEventArgs) Handles prnDocument.BeginPrint
+      mPage = 0
+      ist = 0
+      jst = 0
+      Typ = Nothing
    End Sub
 
    Private Sub tsbPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbTisk.Click

@@ -20,24 +20,27 @@ static int is_down(const char keys[32], KeySym sym)
     return code != 0 && (keys[code / 8] & (1 << (code % 8)));
 }
 
+static int key_down(const char keys[32], int vKey)
+{
+    if (vKey == VK_CONTROL)
+        return is_down(keys, XK_Control_L) || is_down(keys, XK_Control_R);
+    if (vKey >= 'A' && vKey <= 'Z')
+        return is_down(keys, XK_a + (vKey - 'A'));
+    return 0;
+}
+
 short GetAsyncKeyState(int vKey)
 {
     char keys[32];
-    int down;
+    int k;
 
     if (vKey < 0 || vKey > 255) return 0;
     if (!display && !(display = XOpenDisplay(NULL))) return 0;
     XQueryKeymap(display, keys);
-    if (vKey == VK_CONTROL)
-        down = is_down(keys, XK_Control_L) || is_down(keys, XK_Control_R);
-    else if (vKey >= 'A' && vKey <= 'Z')
-        down = is_down(keys, XK_a + (vKey - 'A'));
-    else
-        down = 0;
-    if (!down) {
-        seen[vKey] = 0;
-        return 0;
-    }
+    /* A key seen up at any call is pressed anew when it next goes down. */
+    for (k = 0; k < 256; k++)
+        if (seen[k] && !key_down(keys, k)) seen[k] = 0;
+    if (!key_down(keys, vKey)) return 0;
     if (seen[vKey]) return (short)0x8000;
     seen[vKey] = 1;
     return (short)0x8001;

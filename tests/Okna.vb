@@ -51,7 +51,7 @@ Friend Module Okna
         AddHandler casovac.Tick, Sub()
                                      Dim nalezeny As T = Nothing
                                      For Each f As Form In Application.OpenForms
-                                         If TypeOf f Is T AndAlso f.Visible AndAlso (podminka Is Nothing OrElse podminka(DirectCast(f, T))) Then nalezeny = DirectCast(f, T)
+                                         If TypeOf f Is T AndAlso f.Visible AndAlso Zobrazeno(f) AndAlso (podminka Is Nothing OrElse podminka(DirectCast(f, T))) Then nalezeny = DirectCast(f, T)
                                      Next
                                      If nalezeny IsNot Nothing Then
                                          casovac.Stop()
@@ -60,6 +60,14 @@ Friend Module Okna
                                  End Sub
         casovac.Start()
     End Sub
+
+    ''' <summary>
+    ''' Shown has been raised, so Load is over: a Load that calls DoEvents lets the timer tick while
+    ''' it still runs (Mono's own flag).
+    ''' </summary>
+    Private Function Zobrazeno(f As Form) As Boolean
+        Return CBool(GetType(Form).GetField("shown_raised", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
+    End Function
 
     ''' <summary>Answers the next message box (Mono's MessageBoxForm) whose text holds cast.</summary>
     Public Sub OdpovezZprave(cast As String, vysledek As DialogResult)

@@ -417,8 +417,9 @@ Public Class dlgAddEdit
         Call txtPassword_Validating(sender, New System.ComponentModel.CancelEventArgs())
         Call dtpPlatnostDo_Validating(sender, New System.ComponentModel.CancelEventArgs())
         ' Only direct children of the form are checked. All five validated controls are direct
-        ' children, but a control inside grpTvorbaHesla would be skipped.
-        For Each CHLadam As Object In Me.Controls
+        ' children, but a control inside grpTvorbaHesla would be skipped. They are copied first:
+        ' Mono's GetError adds a control to the form for each control it is asked about.
+        For Each CHLadam As Object In Me.Controls.Cast(Of Control)().ToArray()
             If ErrorProvider.GetError(CHLadam) <> "" Then
                 MessageBox.Show("Neopravili jste všechny chybné údaje." & vbCrLf & vbCrLf & "Opravte všechny chyby.", "Password.NET", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 ChybneUdaje = True

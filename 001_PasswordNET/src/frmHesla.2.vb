@@ -103,6 +103,9 @@ Partial Public Class frmHesla
                         lblPlatnostDO.Text = CStr(Date.FromBinary(cColHesla(lLoop).platnostdo))
                     End If
 
+                    ' The chosen record is the one whose login goes to the clipboard below.
+                    Polozka = lLoop
+
                     If Settings.ShowFloatingWindow = 1S Then
 
                         frmOkno.Text = CStr(cNazovBunky)

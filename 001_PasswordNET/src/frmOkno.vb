@@ -356,7 +356,7 @@ Public Class frmOkno
 
 #Region " Analyzator adresy "
 
-    Private Sub lblAnalyzator_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub lblAnalyzator_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles lblAnalyzator.DragDrop
         lblAnalyzator.Text = e.Data.GetData(DataFormats.Text).ToString
 
         If Not lblAnalyzator.Text.Substring(0, 7) = "http://" And Not lblAnalyzator.Text.Substring(0, 8) = "https://" Then
@@ -366,7 +366,7 @@ Public Class frmOkno
         AnalyzovaniAdresy(lblAnalyzator.Text)
     End Sub
 
-    Private Sub lblAnalyzator_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub lblAnalyzator_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles lblAnalyzator.DragEnter
         If e.Data.GetDataPresent(DataFormats.Text) Then
             e.Effect = DragDropEffects.Copy
         Else

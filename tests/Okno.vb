@@ -100,6 +100,17 @@ Public Class Okno
                   Assert.EndsWith("Password.NET.exe""", CStr(run.GetValue("Password.NET")))
                   NastavitSpusteni(False, "300")
                   Assert.Null(Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run").GetValue("Password.NET"))
+
+                  ' Asociovat writes the .crpf association (into Mono's own registry).
+                  Odpovez(Of dlgNastaveni)(Sub(d)
+                                               d.TabControl1.SelectedTab = d.TabPage2
+                                               d.btnAsociovat.PerformClick()
+                                               d.Cancel_Button.PerformClick()
+                                           End Sub)
+                  Using d As New dlgNastaveni
+                      d.ShowDialog()
+                  End Using
+                  Assert.EndsWith("Password.NET.exe"" ""%1""", CStr(Registry.ClassesRoot.OpenSubKey(".crpf\shell\open\command").GetValue("")))
               End Sub)
     End Sub
 

@@ -59,13 +59,12 @@ Public Class Tisk
             text = p.StandardOutput.ReadToEnd()
             p.WaitForExit()
         End Using
-        ' Mono draws a printer page in points where the page's bounds are in hundredths of an inch,
-        ' so the foot of each page falls off the paper; each record still begins on it.
         For i As Integer = 1 To 14
             Assert.Contains("Záznam " & i & vbLf, text)
+            Assert.Contains("Heslo: Heslo-Záznam " & i & vbLf, text)
         Next
-        Assert.Contains("Heslo: Heslo-Záznam 1" & vbLf, text)
         Assert.Contains("Kategorie: Banka", text)
+        Assert.Contains("Strana 2", text)
     End Sub
 
 End Class

@@ -195,20 +195,24 @@ Partial Public Class frmHesla
    Private Sub prnDocument_PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs) Handles prnDocument.PrintPage
       Dim pismo As New Font("Arial", 10)
       Dim tucne As New Font("Arial", 10, FontStyle.Bold)
+      ' Laid out in points, which the printer's graphics on Windows and on Mono read alike; the
+      ' margins come in hundredths of an inch.
+      e.Graphics.PageUnit = GraphicsUnit.Point
+      Dim okraje As New RectangleF(e.MarginBounds.Left * 0.72F, e.MarginBounds.Top * 0.72F, e.MarginBounds.Width * 0.72F, e.MarginBounds.Height * 0.72F)
       Dim vyska As Single = pismo.GetHeight(e.Graphics)
-      Dim x As Single = e.MarginBounds.Left
+      Dim x As Single = okraje.Left
 
       ' ist is the next record to print (from 1); jst counts the records on this page, and rS is
       ' the height reached on it.
       mPage += 1
       If ist = 0 Then ist = 1
       jst = 0
-      rS = e.MarginBounds.Top
+      rS = okraje.Top
 
       Do While ist <= cColHesla.Count
          ' A record with its category heading takes at most nine lines; it goes to the next page
          ' when it does not fit, unless the page is still empty.
-         If jst > 0 And rS + 9 * vyska > e.MarginBounds.Bottom Then Exit Do
+         If jst > 0 And rS + 9 * vyska > okraje.Bottom Then Exit Do
 
          If cColHesla(ist).Typ <> Typ Then
             Typ = cColHesla(ist).Typ
@@ -223,11 +227,11 @@ Partial Public Class frmHesla
             "Heslo: " & TvorbaHesla(cColHesla(ist).Password), _
             "Poznámka 1: " & cColHesla(ist).Udaj1, _
             "Poznámka 2: " & cColHesla(ist).Udaj2}
-            e.Graphics.DrawString(radek, pismo, Brushes.Black, x + 20, rS)
+            e.Graphics.DrawString(radek, pismo, Brushes.Black, x + 15, rS)
             rS += vyska
          Next
          If cColHesla(ist).PlatnostDo <> 0 Then
-            e.Graphics.DrawString("Platnost hesla do: " & Date.FromBinary(cColHesla(ist).PlatnostDo).ToShortDateString(), pismo, Brushes.Black, x + 20, rS)
+            e.Graphics.DrawString("Platnost hesla do: " & Date.FromBinary(cColHesla(ist).PlatnostDo).ToShortDateString(), pismo, Brushes.Black, x + 15, rS)
             rS += vyska
          End If
          rS += vyska
@@ -236,7 +240,7 @@ Partial Public Class frmHesla
          jst += 1S
       Loop
 
-      e.Graphics.DrawString("Strana " & mPage, pismo, Brushes.Black, x, e.MarginBounds.Bottom + vyska)
+      e.Graphics.DrawString("Strana " & mPage, pismo, Brushes.Black, x, okraje.Bottom + vyska)
 
       e.HasMorePages = ist <= cColHesla.Count
    End Sub

@@ -5,18 +5,6 @@ Public Class Aktualizace
 
     Private Shared ReadOnly Skryte As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
 
-    ''' <summary>A copy of the main program in a folder of its own, notice and tip of the day off.</summary>
-    Private Shared Function KopieProgramu() As String
-        Dim kopie As String = Soubory.NovaSlozka()
-        For Each soubor As String In Directory.GetFiles(Slozka)
-            Dim jmeno As String = Path.GetFileName(soubor)
-            If jmeno.EndsWith(".so") OrElse jmeno.StartsWith("Password.NET.exe") OrElse jmeno.StartsWith("System.") Then File.Copy(soubor, Path.Combine(kopie, jmeno))
-        Next
-        Dim config As String = Path.Combine(kopie, "Password.NET.exe.config")
-        File.WriteAllText(config, File.ReadAllText(config).Replace("key=""ShowNotice"" value=""1""", "key=""ShowNotice"" value=""0""").Replace("key=""ShowTip"" value=""1""", "key=""ShowTip"" value=""0"""))
-        Return kopie
-    End Function
-
     ''' <summary>Answers each message box of the program with Enter (Yes, OK) until none comes.</summary>
     Private Shared Function Zpravy() As Integer
         Dim pocet As Integer = 0

@@ -31,13 +31,9 @@ Public Class Napoveda
 
     <Fact>
     Public Sub NapovedaZHlavnihoOkna()
-        Using proces As Process = Spustit("Password.NET.exe")
+        Using proces As Process = Spustit("Password.NET.exe", slozkaProgramu:=KopieProgramu())
             Try
                 Dim okno As String = CekejNaOkno("Password.NET - Neregistrovan")
-                ' The notice and the tip of the day come first with the program's defaults.
-                For Each dialog As String In {"Upozorn", "Tip dne"}
-                    Xdotool("windowactivate --sync " & CekejNaOkno(dialog) & " key Return")
-                Next
                 Xdotool("windowactivate --sync " & okno & " key F1")
                 Assert.NotEqual("", CekejNaOkno("k programu Password.NET"))
             Finally

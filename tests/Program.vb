@@ -7,10 +7,11 @@ Friend Module Program
     ''' <summary>The build folder: the programs, their stand-ins and this test assembly.</summary>
     Public ReadOnly Slozka As String = Path.GetDirectoryName(GetType(Program).Assembly.Location)
 
-    Public Function Spustit(program As String, Optional argumenty As String = "") As Process
-        Dim info As New ProcessStartInfo("mono", """" & Path.Combine(Slozka, program) & """ " & argumenty)
+    Public Function Spustit(program As String, Optional argumenty As String = "", Optional slozkaProgramu As String = Nothing) As Process
+        Dim cesta As String = Path.Combine(If(slozkaProgramu, Slozka), program)
+        Dim info As New ProcessStartInfo("mono", """" & cesta & """ " & argumenty)
         info.UseShellExecute = False
-        info.WorkingDirectory = Path.GetDirectoryName(Path.Combine(Slozka, program))
+        info.WorkingDirectory = Path.GetDirectoryName(cesta)
         info.EnvironmentVariables("MONO_IOMAP") = "all"
         Return Process.Start(info)
     End Function
@@ -34,6 +35,24 @@ Friend Module Program
             Threading.Thread.Sleep(500)
         Next
         Return ""
+    End Function
+
+    ''' <summary>
+    ''' A copy of the main program and its Help in a folder of its own, with the notice, the tip of
+    ''' the day and the update check off.
+    ''' </summary>
+    Public Function KopieProgramu() As String
+        Dim kopie As String = Soubory.NovaSlozka()
+        For Each soubor As String In Directory.GetFiles(Slozka, "*", SearchOption.AllDirectories)
+            Dim jmeno As String = soubor.Substring(Slozka.Length + 1)
+            If jmeno.StartsWith("Help") OrElse jmeno.EndsWith(".so") OrElse jmeno.StartsWith("Password.NET.exe") OrElse jmeno.StartsWith("System.") Then
+                Directory.CreateDirectory(Path.GetDirectoryName(Path.Combine(kopie, jmeno)))
+                File.Copy(soubor, Path.Combine(kopie, jmeno))
+            End If
+        Next
+        Dim config As String = Path.Combine(kopie, "Password.NET.exe.config")
+        File.WriteAllText(config, File.ReadAllText(config).Replace("key=""ShowNotice"" value=""1""", "key=""ShowNotice"" value=""0""").Replace("key=""ShowTip"" value=""1""", "key=""ShowTip"" value=""0""").Replace("key=""UpdateWeeks"" value=""4""", "key=""UpdateWeeks"" value=""255"""))
+        Return kopie
     End Function
 
     Public Sub Ukoncit(ParamArray programy As String())

@@ -11,12 +11,13 @@ Public Class Soubory
         Return slozka
     End Function
 
-    Friend Shared Sub UlozitJako(f As frmHesla, cesta As String)
+    Friend Shared Sub UlozitJako(f As frmHesla, cesta As String, Optional nejvyssiKlic As Boolean = False)
         OdpovezSouboru(cesta)
         Odpovez(Of dlgUkladani)(Sub(d)
                                     d.PasswordControl.txtPassword1.Text = Heslo
                                     d.PasswordControl.txtPassword2.Text = Heslo
-                                    d.rdbZakladni.Checked = True
+                                    d.rdbZakladni.Checked = Not nejvyssiKlic
+                                    d.rdbNejvyssi.Checked = nejvyssiKlic
                                     d.OK_Button.PerformClick()
                                 End Sub)
         f.tsmUlozitJako.PerformClick()
@@ -55,6 +56,28 @@ Public Class Soubory
                   Assert.Equal(2, cColHesla.Count)
                   Assert.Equal("Účet", cColHesla(2).Popis)
                   Assert.Equal("Načteno", f.lblStav.Text)
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub NejvyssiKlicSJednimZaznamemAZalohaSCislem()
+        Spust(Sub()
+                  Dim slozka As String = NovaSlozka()
+                  Dim soubor As String = Path.Combine(slozka, "hesla.crpf")
+                  ' The first backup is kept: the next one is numbered.
+                  File.WriteAllText(Path.Combine(slozka, "Záloha - hesla.crpf"), "")
+                  Dim f As frmHesla = HlavniSeZaznamy(Zaznam("Web", "Pošta"))
+                  UlozitJako(f, soubor, True)
+                  Assert.True(Ulozeno)
+                  Assert.Equal(0, New FileInfo(Path.Combine(slozka, "Záloha - hesla.crpf")).Length)
+                  Assert.True(File.Exists(Path.Combine(slozka, "Záloha (2) - hesla.crpf")))
+
+                  f.tsmNovy.PerformClick()
+                  ' A file that can't be read shows two errors: they are answered, and the test fails.
+                  OdpovezZprave("", DialogResult.OK)
+                  OdpovezZprave("", DialogResult.OK)
+                  Otevrit(f, soubor, Heslo)
+                  Assert.Equal({"Pošta"}, cColHesla.Cast(Of clsHesla)().Select(Function(z) z.Popis).ToArray())
               End Sub)
     End Sub
 
@@ -199,6 +222,8 @@ Public Class Soubory
             Try
                 Dim dialog As String = CekejNaOkno("^Password.NET$")
                 Assert.NotEqual("", dialog)
+                ' Typed once the prompt has taken the focus.
+                Threading.Thread.Sleep(2000)
                 Xdotool("windowactivate --sync " & dialog & " type --delay 50 " & Heslo)
                 Xdotool("key Return")
                 ' Loaded: the prompt about the record whose password expired comes next.
@@ -210,6 +235,10 @@ Public Class Soubory
                 Next
                 Assert.NotEqual(dialog, upozorneni)
                 Assert.NotEqual("", upozorneni)
+                ' Answered, the main window keeps the open file's name in its title.
+                Xdotool("key Return")
+                Threading.Thread.Sleep(2000)
+                Assert.NotEqual("", Xdotool("search --name ""^hesla - Password.NET - Neregistrovan"""))
             Finally
                 proces.Kill()
             End Try

@@ -11,6 +11,15 @@ Module Module1
     Public Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As Integer, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Integer
 
     ''' <summary>
+    ''' Opens the address or file through the shell. ShellExecute answers 32 or less when it
+    ''' fails, and that throws, as Process.Start does.
+    ''' </summary>
+    Public Sub OtevritAdresu(ByVal adresa As String)
+        Dim vysledek As Integer = ShellExecute(0, "open", adresa, "", "", 1)
+        If vysledek <= 32 Then Throw New System.ComponentModel.Win32Exception(vysledek)
+    End Sub
+
+    ''' <summary>
     ''' Win32 values passed to EnableMenuItem on the handle from GetSystemMenu to grey out the
     ''' window's Close command.
     ''' </summary>
@@ -381,12 +390,12 @@ Module Module1
         Dim i As Int16
 
         For Polozka = 0 To fsXmlFiles.Length - 1
-            strFileName = fsXmlFiles(Polozka).ToString
+            strFileName = fsXmlFiles(Polozka).Name
             If strZaloha = strFileName Then 'soubor existuje v adresáři
                 For z = 2 To Int16.MaxValue
                     Dim blnCheck As Boolean = False
                     For i = 0 To fsXmlFiles.Length - 1
-                        strFileName = fsXmlFiles(i).ToString
+                        strFileName = fsXmlFiles(i).Name
                         strZaloha = "Záloha (" & z & ") - " & Path.GetFileName(pStrFileName)
                         If strZaloha = strFileName Then
                             blnCheck = True

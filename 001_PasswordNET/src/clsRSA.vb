@@ -75,6 +75,11 @@ Public Class clsRSA
             binarni.Close()
         End Try
 
+        'Šifra nesmí být kratší než klíč, jinak čtení nenajde jeho konec: doplní se zašifrované prázdné bloky
+        Do While strPasswords.Length < pwdFile.Length
+            strPasswords &= System.Convert.ToBase64String(rsa.Encrypt(New Byte() {}, False))
+        Loop
+
         'Od tohoto místa je proveden druhý Postup
         'Do pole načteme soubor vůči kterému chceme hesla "přivázat"
         'Do tohoto pole vepíšeme kontrolní součást

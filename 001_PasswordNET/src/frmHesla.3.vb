@@ -119,7 +119,7 @@ Partial Public Class frmHesla
         If Not JeWebovaAdresa(hodnota, odkaz) AndAlso Not JeWebovaAdresa("http://" & hodnota, odkaz) Then
             Throw New ArgumentException("Neplatná adresa.", "adresa")
         End If
-        Process.Start(odkaz.AbsoluteUri)
+        OtevritAdresu(odkaz.AbsoluteUri)
     End Sub
 
     Private Shared Function JeWebovaAdresa(ByVal hodnota As String, ByRef odkaz As Uri) As Boolean
@@ -170,7 +170,7 @@ Partial Public Class frmHesla
     Private Sub tsmAktualzovatProgramManualne_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmAktualzovatProgramManualne.Click
         BezpecnostniLimit = Settings.LockSec
         Try
-            Process.Start("http://www.passwordnet.example/download.php")
+            OtevritAdresu("http://www.passwordnet.example/download.php")
         Catch ex As Exception
         End Try
     End Sub
@@ -245,7 +245,7 @@ Partial Public Class frmHesla
     Private Sub tsmStrankyProgramu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmStrankyProgramu.Click
         BezpecnostniLimit = Settings.LockSec
         Try
-            Process.Start("http://www.passwordnet.example/")
+            OtevritAdresu("http://www.passwordnet.example/")
         Catch ex As Exception
         End Try
     End Sub

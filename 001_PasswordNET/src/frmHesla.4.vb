@@ -140,7 +140,7 @@ Partial Public Class frmHesla
             Try
                 ' The page is opened first. If that throws, the login is not copied, and status 5
                 ' is shown instead.
-                System.Diagnostics.Process.Start(lblStranka.Text)
+                OtevritAdresu(lblStranka.Text)
                 System.Windows.Forms.Clipboard.SetText(cColHesla.Item(Polozka).login, TextDataFormat.Text)
                 SchrankaStav(1)
                 ' LoginPassword and Tick record what was copied and when, for tmrSend, which is
@@ -465,7 +465,7 @@ Nove:
 
                     If objCryptRSA.EncryptRSA(kC_MemoryStream2, kC_ZalohaFileName, Password, prbPrubeh) = True Then
                         If Settings.ShowTrayIcon = 1 Then
-                            NotifyIcon.ShowBalloonTip(1000, "Password.NET", "Vytvořena záloha souboru " & System.IO.Path.GetFileName(pStrHeslaFileName), ToolTipIcon.Info)
+                            NotifyIcon.ShowBalloonTip(1000, "Password.NET", "Vytvořena záloha souboru " & System.IO.Path.GetFileName(SoubStr), ToolTipIcon.Info)
                         End If
                         lblStav.Text = "Soubor zálohy byl uložen."
                         UlozenoZaloha = True
@@ -480,7 +480,7 @@ Zaloha1:
                 'Chybové hlášení zálohy
                 lblStav.Text = "Chyba v ukládání zálohy souboru."
                 If Settings.ShowTrayIcon = 1 Then
-                    NotifyIcon.ShowBalloonTip(1000, "Password.NET", "Chyba v ukládání zálohy souboru " & System.IO.Path.GetFileName(pStrHeslaFileName), ToolTipIcon.Error)
+                    NotifyIcon.ShowBalloonTip(1000, "Password.NET", "Chyba v ukládání zálohy souboru " & System.IO.Path.GetFileName(SoubStr), ToolTipIcon.Error)
                 Else
                     MessageBox.Show("Chyba v ukládání zálohy souboru.", "Password.NET", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End If

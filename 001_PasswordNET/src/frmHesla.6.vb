@@ -76,6 +76,7 @@ Partial Public Class frmHesla
             ' A new PrinterSettings reports the default printer, so the tooltip names it.
             tsbTisk.ToolTipText = "Tisk (" & pPrinterSettings.PrinterName & ")"
 
+            Me.Text = frmOknoText
             'Párování z příkazové řádky
             ' Every argument quoted, as Windows starts the program through the .crpf association;
             ' Mono's Environment.CommandLine quotes only arguments with spaces.
@@ -114,7 +115,6 @@ Partial Public Class frmHesla
 
             End If
 
-            Me.Text = frmOknoText
             Me.Show()
 
             If Settings.ShowNotice = 1 Then
@@ -270,6 +270,8 @@ Partial Public Class frmHesla
         End If
 
         mApp.Save()
+        ' Hidden before the program ends, so that its finalizer leaves no icon to the tray.
+        NotifyIcon.Visible = False
     End Sub
 
 #End Region

@@ -94,7 +94,7 @@ Public Class frmOkno
             Try
                 ' If the page cannot be opened, the login is not copied either and the status is
                 ' set to 5.
-                Process.Start(cColHesla.Item(Polozka).stranka)
+                OtevritAdresu(cColHesla.Item(Polozka).stranka)
                 Clipboard.SetText(cColHesla.Item(Polozka).login, TextDataFormat.Text)
                 SchrankaStav(1)
 
@@ -112,7 +112,7 @@ Public Class frmOkno
         If (cColHesla.Count > 0) And Polozka <> 0 Then
             Try
                 ' The note text is started as a path or address. Any failure is silently ignored.
-                Process.Start(lblUdaj1.Text)
+                OtevritAdresu(lblUdaj1.Text)
             Catch ex As Exception
             End Try
         End If
@@ -122,7 +122,7 @@ Public Class frmOkno
         BezpecnostniLimit = Settings.LockSec
         If (cColHesla.Count > 0) And Polozka <> 0 Then
             Try
-                Process.Start(lblUdaj2.Text)
+                OtevritAdresu(lblUdaj2.Text)
             Catch ex As Exception
             End Try
         End If
@@ -359,7 +359,7 @@ Public Class frmOkno
     Private Sub lblAnalyzator_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles lblAnalyzator.DragDrop
         lblAnalyzator.Text = e.Data.GetData(DataFormats.Text).ToString
 
-        If Not lblAnalyzator.Text.Substring(0, 7) = "http://" And Not lblAnalyzator.Text.Substring(0, 8) = "https://" Then
+        If Not lblAnalyzator.Text.StartsWith("http://") And Not lblAnalyzator.Text.StartsWith("https://") Then
             lblAnalyzator.Text = lblAnalyzator.Text.Insert(0, "http://")
         End If
 

@@ -75,23 +75,26 @@ Public Class Okno
     Public Sub NastaveniPrijmeSpravneAOdmitneChybne()
         Spust(Sub()
                   Okna.Hlavni()
-                  Dim zustalo As Boolean, zprava As Boolean
-                  Odpovez(Of dlgNastaveni)(Sub(d)
-                                               d.txtLockSec.Text = "abc"
-                                               Odpovez(Of Form)(Sub(m)
-                                                                    zprava = True
-                                                                    m.DialogResult = DialogResult.OK
-                                                                End Sub, Function(m) m.GetType().Name = "MessageBoxForm" AndAlso TextZpravy(m).StartsWith("Neopravili"))
-                                               d.OK_Button.PerformClick()
-                                               zustalo = d.Visible
-                                               d.Cancel_Button.PerformClick()
-                                           End Sub)
-                  Using d As New dlgNastaveni
-                      d.ShowDialog()
-                  End Using
-                  Assert.True(zprava)
-                  Assert.True(zustalo)
-                  Assert.Equal(CShort(300), Settings.LockSec)
+                  ' Not a number, and more than the lock time (Int16) holds.
+                  For Each chybne As String In {"abc", "40000"}
+                      Dim zustalo As Boolean = False, zprava As Boolean = False
+                      Odpovez(Of dlgNastaveni)(Sub(d)
+                                                   d.txtLockSec.Text = chybne
+                                                   Odpovez(Of Form)(Sub(m)
+                                                                        zprava = True
+                                                                        m.DialogResult = DialogResult.OK
+                                                                    End Sub, Function(m) m.GetType().Name = "MessageBoxForm" AndAlso TextZpravy(m).StartsWith("Neopravili"))
+                                                   d.OK_Button.PerformClick()
+                                                   zustalo = d.Visible
+                                                   d.Cancel_Button.PerformClick()
+                                               End Sub)
+                      Using d As New dlgNastaveni
+                          d.ShowDialog()
+                      End Using
+                      Assert.True(zprava)
+                      Assert.True(zustalo)
+                      Assert.Equal(CShort(300), Settings.LockSec)
+                  Next
 
                   NastavitSpusteni(True, "120")
                   Assert.Equal(CShort(120), Settings.LockSec)

@@ -67,4 +67,23 @@ Public Class Tisk
         Assert.Contains("Strana 2", text)
     End Sub
 
+    <Fact>
+    Public Sub VzhledStrankyOtevreDialogAPoOKNahled()
+        Spust(Sub()
+                  Dim f As frmHesla = HlavniSeZaznamy(Zaznamy(1))
+                  Dim skryte As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                  Dim nahled As Boolean
+                  Odpovez(Of Form)(Sub(d)
+                                       Dim dialog As Object = d.GetType().GetField("owner", skryte).GetValue(d)
+                                       DirectCast(GetType(PageSetupDialog).GetField("button_ok", skryte).GetValue(dialog), Button).PerformClick()
+                                   End Sub, Function(d) d.GetType().Name = "DialogForm")
+                  Odpovez(Of PrintPreviewDialog)(Sub(d)
+                                                     nahled = True
+                                                     d.Close()
+                                                 End Sub)
+                  f.tsmVzhledStranky.PerformClick()
+                  Assert.True(nahled)
+              End Sub)
+    End Sub
+
 End Class

@@ -40,22 +40,26 @@ Public Class Zaznamy
                   Dim prazdne As Boolean, sila As String = Nothing
                   Odpovez(Of dlgAddEdit)(Sub(d)
                                              d.txtLogin.Text = ""
+                                             d.txtStranka.Text = "http://ucet.example/"
                                              Odpovez(Of Form)(Sub(m)
                                                                   prazdne = True
                                                                   m.DialogResult = DialogResult.OK
                                                               End Sub, Function(m) m.GetType().Name = "MessageBoxForm" AndAlso TextZpravy(m).StartsWith("Neopravili"))
                                              d.OK_Button.PerformClick()
-                                             Odpovez(Of dlgPridatPrejmenovat)(Sub(p)
-                                                                                  p.txtKategorie.Text = "Web/Banka"
-                                                                                  p.OK_Button.PerformClick()
-                                                                              End Sub)
-                                             d.PřidatKategoriiToolStripMenuItem.PerformClick()
-                                             d.btnTvorbaHesla.PerformClick()
-                                             d.cmdGenerate.PerformClick()
-                                             sila = d.txtPassword.lblPower.Text
-                                             d.txtPopis.Text = "Účet"
-                                             d.txtLogin.Text = "jan"
-                                             d.OK_Button.PerformClick()
+                                             ' Refused: the dialog stays open, and the correction goes on in it.
+                                             Odpovez(Of dlgAddEdit)(Sub(o)
+                                                                        Odpovez(Of dlgPridatPrejmenovat)(Sub(p)
+                                                                                                             p.txtKategorie.Text = "Web/Banka"
+                                                                                                             p.OK_Button.PerformClick()
+                                                                                                         End Sub)
+                                                                        o.PřidatKategoriiToolStripMenuItem.PerformClick()
+                                                                        o.btnTvorbaHesla.PerformClick()
+                                                                        o.cmdGenerate.PerformClick()
+                                                                        sila = o.txtPassword.lblPower.Text
+                                                                        o.txtPopis.Text = "Účet"
+                                                                        o.txtLogin.Text = "jan"
+                                                                        o.OK_Button.PerformClick()
+                                                                    End Sub)
                                          End Sub)
                   f.tsmNovyZ.PerformClick()
                   Assert.True(prazdne)
@@ -63,17 +67,17 @@ Public Class Zaznamy
                   Assert.Equal(2, cColHesla.Count)
                   Assert.Equal("Web/Banka", cColHesla(2).Typ)
                   Assert.NotEqual("", cColHesla(2).Password)
+                  Assert.Equal("http://ucet.example/", cColHesla(2).Stranka)
 
                   Vybrat(f, "Web/Banka", "Účet")
                   Odpovez(Of dlgAddEdit)(Sub(d)
-                                             ' The dialog's tree takes the focus and selects its first category, as a user sees it.
-                                             d.txtKategorie.Text = "Web/Banka"
                                              d.txtStranka.Text = "http://banka.example/"
                                              d.OK_Button.PerformClick()
                                          End Sub)
                   f.tsmEditovatZ.PerformClick()
                   Assert.Equal(2, cColHesla.Count)
                   Assert.Equal("http://banka.example/", cColHesla(2).Stranka)
+                  Assert.Equal("Web/Banka", cColHesla(2).Typ)
 
                   Vybrat(f, "Web/Banka", "Účet")
                   f.tsmDuplikovatZ.PerformClick()
@@ -214,7 +218,7 @@ Public Class Zaznamy
     <Fact>
     Public Sub PlovouciOknoAAdresaPretazenaNaServer()
         Spust(Sub()
-                  Dim f As frmHesla = HlavniSeZaznamy(Zaznam("Web", "Pošta", "http://posta.example/"), Zaznam("Web", "Banka", "http://banka.example/login"))
+                  Dim f As frmHesla = HlavniSeZaznamy(Zaznam("Web", "Pošta", "http://posta.example/"), Zaznam("Web", "Banka", "http://b.cz"))
                   Vybrat(f, "Web")
                   f.tsmZobrazitPlujiciOkno.PerformClick()
                   Dim okno As frmOkno = Global.Password.NET.My.MyProject.Forms.frmOkno
@@ -224,7 +228,7 @@ Public Class Zaznamy
                   okno.tsm40.PerformClick()
                   Assert.Equal(CByte(40), Settings.FloatingWindowOpacity)
 
-                  Dim adresa As New DragEventArgs(New DataObject(DataFormats.Text, "banka.example/login"), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)
+                  Dim adresa As New DragEventArgs(New DataObject(DataFormats.Text, "b.cz"), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)
                   GetType(frmOkno).GetMethod("lblAnalyzator_DragDrop", Skryte).Invoke(okno, New Object() {okno.lblAnalyzator, adresa})
                   Assert.Equal("Banka", okno.Text)
                   Assert.Equal("jan", Clipboard.GetText())
@@ -258,6 +262,31 @@ Public Class Zaznamy
                   Tick = Date.Now.AddMinutes(-3)
                   Assert.True(Cekej(Function() Not Clipboard.ContainsText()))
               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PrechodNaPrihlaseniAPoznamkaOtevrouAdresu()
+        ' A recording xdg-open first on PATH stands for the desktop's browser.
+        Dim slozka As String = Soubory.NovaSlozka()
+        Dim adresy As String = Path.Combine(slozka, "adresy")
+        File.WriteAllText(Path.Combine(slozka, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> """ & adresy & """" & vbLf)
+        Process.Start("chmod", "+x """ & Path.Combine(slozka, "xdg-open") & """").WaitForExit()
+        Dim cesta As String = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", slozka & ":" & cesta)
+        Try
+            Spust(Sub()
+                      Dim f As frmHesla = HlavniSeZaznamy(New clsHesla("Web", 1, "http://banka.example/login", "Banka", "jan", "Heslo-Banka", "www.banka.example/poznamka", "", 0))
+                      Vybrat(f, "Web", "Banka")
+                      Clipboard.Clear()
+                      f.tsmPrejitNaPrihlaseni.PerformClick()
+                      Assert.Equal("jan", Clipboard.GetText())
+                      GetType(Control).GetMethod("OnClick", Skryte).Invoke(f.lblUdaj1, New Object() {EventArgs.Empty})
+                  End Sub)
+            Assert.True(Cekej(Function() File.Exists(adresy) AndAlso File.ReadAllLines(adresy).Length = 2))
+            Assert.Equal({"http://banka.example/login", "http://www.banka.example/poznamka"}, File.ReadAllLines(adresy))
+        Finally
+            Environment.SetEnvironmentVariable("PATH", cesta)
+        End Try
     End Sub
 
 End Class

@@ -368,6 +368,7 @@ Public Class dlgAddEdit
                 Try
                     txtKategorie.Text = frmHesla.trvKategorie.SelectedNode.FullPath
                     txtNovyTyp.Text = frmHesla.trvKategorie.SelectedNode.FullPath
+                    VybratKategorii(trvKategorie.Nodes)
                 Catch ex
 
                 End Try
@@ -377,6 +378,7 @@ Public Class dlgAddEdit
         ElseIf AddEdit = 2 Then
             Me.Text = "Editovat  záznam"
             txtKategorie.Text = cColHesla(Polozka).typ
+            VybratKategorii(trvKategorie.Nodes)
             txtPopis.Text = cColHesla(Polozka).popis
             txtStranka.Text = cColHesla(Polozka).stranka
             txtLogin.Text = cColHesla(Polozka).login
@@ -405,6 +407,15 @@ Public Class dlgAddEdit
         vDatum = Date.Now.Date
         dtpPlatnostDo.Value = Date.FromBinary(vDatum.AddDays(1).Date.ToBinary)
         dtpPlatnostDo.MinDate = dtpPlatnostDo.Value
+    End Sub
+    ''' <summary>
+    ''' The tree starts on the category in txtKategorie, so that the tree taking the focus keeps it.
+    ''' </summary>
+    Private Sub VybratKategorii(ByVal uzly As TreeNodeCollection)
+        For Each uzel As TreeNode In uzly
+            If uzel.FullPath = txtKategorie.Text Then trvKategorie.SelectedNode = uzel
+            VybratKategorii(uzel.Nodes)
+        Next
     End Sub
     Private Sub OK_Button_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         BezpecnostniLimit = Settings.LockSec
@@ -481,8 +492,7 @@ Pokracovat:
                 Application.DoEvents()
             Next i
         Else
-            ' The designer gives OK_Button DialogResult.OK. Resetting it to None keeps the dialog
-            ' open so the marked fields can be corrected.
+            ' None keeps the dialog open so the marked fields can be corrected.
             Me.DialogResult = DialogResult.None
             Return
         End If

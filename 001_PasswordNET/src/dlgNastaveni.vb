@@ -62,13 +62,13 @@ Public Class dlgNastaveni
     End Sub
 
     ''' <summary>
-    ''' Accepts only 0 to 65535. Empty text, non-digits and out-of-range numbers all throw and set
-    ''' the error.
+    ''' Accepts only 0 to 32767, what Settings.LockSec (Int16) holds. Empty text, non-digits and
+    ''' out-of-range numbers all throw and set the error.
     ''' </summary>
     Private Sub txtLockSec_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtLockSec.Validating
         'Zabezpečení
         Try
-            Dim LockSec As UInt16 = Convert.ToUInt16(txtLockSec.Text)
+            Dim LockSec As Int16 = Convert.ToUInt16(txtLockSec.Text)
             ErrorProvider.SetError(txtLockSec, Nothing)
         Catch ex As Exception
             ErrorProvider.SetError(txtLockSec, "Nesprávný formát.")
@@ -253,7 +253,7 @@ Public Class dlgNastaveni
             Else
                 Settings.ClearClipboardOnExit = 0
             End If
-            ' Relies on the validation above; the text is known to fit 0 to 65535 here.
+            ' Relies on the validation above; the text is known to fit 0 to 32767 here.
             Settings.LockSec = txtLockSec.Text
             ' Reassigned after the save so it takes the new value rather than the one read at the
             ' top.

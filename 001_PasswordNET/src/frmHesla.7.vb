@@ -149,9 +149,8 @@ Partial Public Class frmHesla
             Return p
          End If
       Next
-      ' This is thrown when the printer offers no manual feed, so the page setup dialog never
-      ' opens.
-      Throw New Exception("Nenalezen požadovaný zdroj papíru")
+      ' A printer with no such source (Mono never reports a manual feed) keeps its own source.
+      Return ps.PaperSource
    End Function
 
    Private Sub tsmNastaveniTisku_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmVzhledStranky.Click

@@ -126,11 +126,10 @@ lblIOError:
             End If
             If Path.GetExtension(pStrHeslaFileName) = ".crpf" Then
                 lblBezpecnostniLimit.ForeColor = Color.Black
-                ' CByte throws if the limit is negative or the minutes exceed 255 (a limit of
-                ' 15360 s or more). The exception is swallowed and the label keeps its previous
-                ' text.
+                ' CByte throws if the limit is negative. The exception is swallowed and the label
+                ' keeps its previous text.
                 Try
-                    Dim Minuta As Byte = CByte(BezpecnostniLimit \ 60)
+                    Dim Minuta As Int16 = BezpecnostniLimit \ 60
                     Dim Vteryna As Byte = CByte(BezpecnostniLimit - Minuta * 60)
                     If Vteryna < 10 Then
                         lblBezpecnostniLimit.Text = "Bezpečnostní limit vyprší za " & CStr(Minuta) & ":0" & CStr(Vteryna)

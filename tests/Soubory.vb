@@ -220,10 +220,12 @@ Public Class Soubory
         Spust(Sub() UlozitJako(HlavniSeZaznamy(Zaznam("Web", "Prošlé", platnostDo:=Date.Now.Date.AddDays(-1).ToBinary())), soubor))
         Using proces As Process = Spustit("Password.NET.exe", """" & soubor & """")
             Try
+                ' The splash screen is titled "Password.NET" too: the prompt is looked for once the main
+                ' window is there and has taken the focus.
+                Assert.NotEqual("", CekejNaOkno("^Password.NET - Neregistrovan"))
+                Threading.Thread.Sleep(2000)
                 Dim dialog As String = CekejNaOkno("^Password.NET$")
                 Assert.NotEqual("", dialog)
-                ' Typed once the prompt has taken the focus.
-                Threading.Thread.Sleep(2000)
                 Xdotool("windowactivate --sync " & dialog & " type --delay 50 " & Heslo)
                 Xdotool("key Return")
                 ' Loaded: the prompt about the record whose password expired comes next.

@@ -84,6 +84,49 @@ Public Class Aktualizace
     End Sub
 
     <Fact>
+    Public Sub NestazenySouborSeNepocitaAChybejiciDalsiVerzeKonci()
+        ' The INI as the update server left it: one file on a server that refuses, no DalsiVerze.
+        Dim slozka As String = Path.Combine(Application.StartupPath, "Updates")
+        Dim nova As Boolean = Not Directory.Exists(slozka)
+        Directory.CreateDirectory(slozka)
+        File.WriteAllText(Path.Combine(slozka, "Password.NET Update.ini"), String.Join(vbCrLf, "[Password.NET]", "AktualniVerze=1.0.0.1", "Server1=http://127.0.0.1:1/", "[1.0.0.0]", "PocetSouboru=1", "File1O=a.txt", "File1K=a.txt"))
+        Dim pocet As Short = 0
+        Dim stazeno As Boolean = True
+        Try
+            Spust(Sub()
+                      Using d As New dlgAktualizace
+                          OdpovezZprave("", DialogResult.OK)
+                          stazeno = d.DownloadFile("1.0.0.0", pocet)
+                      End Using
+                  End Sub)
+        Finally
+            If nova Then Directory.Delete(slozka, True)
+        End Try
+        Assert.False(stazeno)
+        Assert.Equal(0S, pocet)
+    End Sub
+
+    <Fact>
+    Public Sub BezpecnaAdresaZustaneBezpecna()
+        ' The server sees the start of a TLS handshake (&H16), not a plain "GET".
+        Dim naslouchani As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        naslouchani.Start()
+        Dim prvni As Integer = -1
+        Dim server As Threading.Tasks.Task = Threading.Tasks.Task.Run(Sub()
+                                                                          Using klient As Net.Sockets.TcpClient = naslouchani.AcceptTcpClient()
+                                                                              prvni = klient.GetStream().ReadByte()
+                                                                          End Using
+                                                                      End Sub)
+        Spust(Sub()
+                  OdpovezZprave("", DialogResult.OK)
+                  DownloadFileWeb("https://127.0.0.1:" & CType(naslouchani.LocalEndpoint, Net.IPEndPoint).Port & "/Updates/updates.php", False)
+              End Sub)
+        server.Wait(10000)
+        naslouchani.Stop()
+        Assert.Equal(&H16, prvni)
+    End Sub
+
+    <Fact>
     Public Sub DarovaniNeregistrovanaKopieAZaslaniSifrovanychUdaju()
         Dim posta As String = Path.Combine(Soubory.NovaSlozka(), "posta.txt")
         Dim prohlizec As String = Path.Combine(Path.GetDirectoryName(posta), "prohlizec")

@@ -106,6 +106,18 @@ Public Class Soubory
                   Assert.False(File.Exists(soubor))
                   Assert.False(Ulozeno)
                   Assert.Equal("Chyba v ukládání souboru.", f.lblStav.Text)
+
+                  ' An existing file chosen as the target, then cancelled, stays as it was: by Save and by Save as.
+                  Dim jiny As String = Path.Combine(Path.GetDirectoryName(soubor), "jiny.crpf")
+                  File.WriteAllText(jiny, "data")
+                  For Each polozka As ToolStripMenuItem In {f.tsmUlozit, f.tsmUlozitJako}
+                      OdpovezSouboru(jiny)
+                      OdpovezZprave("jiny.crpf", DialogResult.Yes)
+                      Odpovez(Of dlgUkladani)(Sub(d) d.Cancel_Button.PerformClick())
+                      OdpovezZprave("Chyba v ukládání souboru.", DialogResult.OK)
+                      polozka.PerformClick()
+                      Assert.Equal("data", File.ReadAllText(jiny))
+                  Next
               End Sub)
     End Sub
 
@@ -190,8 +202,17 @@ Public Class Soubory
                   Ulozeno = False
                   UlozenoZaloha = False
                   Assert.True(Cekej(Function() f.tsmZamknout.Enabled))
-                  OdpovezHeslem(Heslo)
+                  ' A login chosen before the lock: Ctrl+V while the prompt is up gives no password.
+                  Zaznamy.Vybrat(f, "Web", "Pošta")
+                  Dim schranka As String = Nothing
+                  Odpovez(Of dlgZadejHeslo)(Sub(d)
+                                                Zaznamy.Klavesy("v")
+                                                schranka = Clipboard.GetText()
+                                                d.PasswordCheckControl.SelPassword = Heslo
+                                                d.OK_Button.PerformClick()
+                                            End Sub)
                   f.tsmZamknout.PerformClick()
+                  Assert.Equal("jan", schranka)
                   Assert.True(File.Exists(zaloha))
                   Assert.Equal(2, cColHesla.Count)
 

@@ -83,6 +83,10 @@ Public Class Tisk
                                                  End Sub)
                   f.tsmVzhledStranky.PerformClick()
                   Assert.True(nahled)
+                  ' The margins leave room to print on the landscape page.
+                  Dim strana As Printing.PageSettings = f.prnDocument.DefaultPageSettings
+                  Assert.True(strana.Landscape)
+                  Assert.True(strana.Margins.Top + strana.Margins.Bottom < strana.Bounds.Height)
               End Sub)
     End Sub
 

@@ -22,7 +22,7 @@ Public Class Zaznamy
     End Sub
 
     ''' <summary>Ctrl with the key, held long enough for the timers that watch the keyboard.</summary>
-    Private Shared Sub Klavesy(klavesa As String)
+    Friend Shared Sub Klavesy(klavesa As String)
         Xdotool("keydown ctrl keydown " & klavesa)
         Cekej(Function() False, 1)
         Xdotool("keyup " & klavesa & " keyup ctrl")
@@ -117,11 +117,16 @@ Public Class Zaznamy
                                              OdpovezZprave("Neopravili", DialogResult.OK)
                                              d.OK_Button.PerformClick()
                                              odmitnuto = d.Visible
-                                             d.Cancel_Button.PerformClick()
+                                             ' Without a limited expiry the date is not checked, and the record is saved.
+                                             d.chbOmezenaPlatnost.Checked = False
+                                             OdpovezZprave("Neopravili", DialogResult.OK)
+                                             d.OK_Button.PerformClick()
+                                             If d.Visible Then d.Cancel_Button.PerformClick()
                                          End Sub)
                   f.tsmEditovatZ.PerformClick()
                   Assert.True(odmitnuto)
                   Assert.Equal(3, cColHesla.Count)
+                  Assert.Equal(0L, cColHesla.Cast(Of clsHesla)().Single(Function(z) z.Popis = "Steam").PlatnostDo)
               End Sub)
     End Sub
 

@@ -260,9 +260,8 @@ Module Module1
         Dim resultsStream As System.IO.StreamReader
         Dim results As String
 
-        If url.Substring(0, 7) <> "http://" Then
-            If url.Substring(0, 8) = "https://" Then url = url.Remove(0, 8)
-
+        ' An address without a scheme gets http://; a secure (https://) one keeps its scheme.
+        If url.Substring(0, 7) <> "http://" AndAlso url.Substring(0, 8) <> "https://" Then
             url = url.Insert(0, "http://")
         End If
 
@@ -322,24 +321,31 @@ Module Module1
         rk = Registry.ClassesRoot.CreateSubKey(".crpf")
         rk.SetValue("", "Šifrovaný soubor crpf")
         rk.SetValue("Content Type", ".crpf")
+        rk.Close()
 
         rk = Registry.ClassesRoot.CreateSubKey(".crpf\.crpf")
+        rk.Close()
 
         rk = Registry.ClassesRoot.CreateSubKey(".crpf\.crpf\ShellNew")
+        rk.Close()
 
         rk = Registry.ClassesRoot.CreateSubKey(".crpf\DefaultIcon")
         rk.SetValue("", Application.StartupPath & "\Password.NET.ico", RegistryValueKind.ExpandString)
+        rk.Close()
 
         rk = Registry.ClassesRoot.CreateSubKey(".crpf\shell")
         rk.SetValue("", "open")
+        rk.Close()
 
         rk = Registry.ClassesRoot.CreateSubKey(".crpf\shell\open")
         rk.SetValue("", "Open")
+        rk.Close()
 
         rk = Registry.ClassesRoot.CreateSubKey(".crpf\shell\open\command")
         ' The exe path and "%1" are each quoted, so paths with spaces reach the program as one
         ' argument.
         rk.SetValue("", """" & Application.StartupPath & "\Password.NET.exe"" ""%1""", RegistryValueKind.ExpandString)
+        rk.Close()
     End Sub
 
     ''' <summary>

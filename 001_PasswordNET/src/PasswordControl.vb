@@ -114,8 +114,11 @@ Public Class PasswordControl
         Dim Big As Byte = 0
         Dim Digital As Byte = 0
         Dim Other As Byte = 0
+        ' An empty password rates 1, as one with a single kind does.
+        Power = Color.Red
+        Value = 1
         Try
-            For Position As Short = 0 To txtPassword1.Text.Length
+            For Position As Short = 0 To txtPassword1.Text.Length - 1
                 Select Case txtPassword1.Text.Chars(Position)
                     Case "0"c To "9"c
                         Digital = 1

@@ -150,7 +150,7 @@ Public Class clsDES
                     If filename(4) = "1" Then
                         decryptor = New CryptoStream(decrstm, objDES.CreateDecryptor(TheKey, Vector), CryptoStreamMode.Write)
                     Else
-                        Throw New ApplicationException("Neznámá verze souboru (" & filename(3) & ").")
+                        Throw New ApplicationException("Neznámá verze souboru (" & filename(4) & ").")
                     End If
 
                     'Kontrola míry bezpečnosti
@@ -205,7 +205,7 @@ Public Class clsDES
             End Try
 
         Catch ex As Exception
-            If ex.Message = "Neznámý typ souboru (." & Left(filename, 3) & ")." Or ex.Message = "Neznámá verze souboru (" & Mid(filename, 4, 1) & ")." Then
+            If ex.Message = "Neznámý typ souboru (." & Left(filename, 3) & ")." Or ex.Message = "Neznámá verze souboru (" & Mid(filename, 5, 1) & ")." Then
                 Throw New ApplicationException(ex.Message)
             Else
                 Throw New ApplicationException("Chyba v otevírání souboru.")

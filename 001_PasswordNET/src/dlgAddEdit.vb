@@ -426,7 +426,8 @@ Public Class dlgAddEdit
         Call txtPopis_Validating(sender, New System.ComponentModel.CancelEventArgs())
         Call txtLogin_Validating(sender, New System.ComponentModel.CancelEventArgs())
         Call txtPassword_Validating(sender, New System.ComponentModel.CancelEventArgs())
-        Call dtpPlatnostDo_Validating(sender, New System.ComponentModel.CancelEventArgs())
+        ' The date is checked only when the expiry is limited.
+        If chbOmezenaPlatnost.Checked Then Call dtpPlatnostDo_Validating(sender, New System.ComponentModel.CancelEventArgs())
         ' Only direct children of the form are checked. All five validated controls are direct
         ' children, but a control inside grpTvorbaHesla would be skipped. They are copied first:
         ' Mono's GetError adds a control to the form for each control it is asked about.
@@ -475,6 +476,7 @@ Pokracovat:
                         ElseIf dlgNovyPopis.DialogResult = Windows.Forms.DialogResult.Abort Then
                             Me.DialogResult = Windows.Forms.DialogResult.Abort
                             Close()
+                            Exit Sub
                         ElseIf dlgNovyPopis.DialogResult = Windows.Forms.DialogResult.Cancel Then
                             MessageBox.Show("Nevyplnili jste nový popis pro záznam.", "Password.NET", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         End If
@@ -498,7 +500,9 @@ Pokracovat:
         End If
         With cConNewHeslo
             .Typ = txtKategorie.Text
-            ' Rnd returns a Single in [0, 1), so the ID is that value scaled by 1E+18.
+            ' Rnd returns a Single in [0, 1), so the ID is that value scaled by 1E+18. Randomize
+            ' seeds it from the clock, so each start draws other IDs.
+            Randomize()
             .ID = Rnd(Rnd(1.0E+18F)) * 1.0E+18F
             .Popis = txtPopis.Text
             .Stranka = txtStranka.Text

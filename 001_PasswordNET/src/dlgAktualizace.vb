@@ -31,7 +31,7 @@ Public Class dlgAktualizace
         Dim ConnState As Integer
         Dim ConnName As String = Space(513)
         If (InternetGetConnectedStateEx(ConnState, ConnName, 512, 0)) Then
-            If (ConnState And Not (INTERNET_CONNECTION_OFFLINE)) Then
+            If (ConnState And INTERNET_CONNECTION_OFFLINE) = 0 Then
                 Dim res As DialogResult
                 res = MessageBox.Show("Nalezeno připojení na internet (" & Strings.Left(ConnName, InStr(1, ConnName, vbNullChar) - 1) & " - Stav online)" & vbCrLf & "Chcete provést aktualizace?", "Password.NET", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                 If res = DialogResult.Yes Then
@@ -54,7 +54,7 @@ Public Class dlgAktualizace
                         Dim inifile As New StreamWriter(Application.StartupPath & "\Updates\Password.NET Update.ini", False, cenc)
 
                         Dim sUrl As String = "http://www.updates.example/Password.NET/"
-                        inifile.Write(DownloadFileWeb(sUrl & "Updates/updates.php?date=" & Date.Now.Year & "-" & Date.Now.Month & "-" & Date.Now.Day & "&time=" & Date.Now.TimeOfDay.ToString & "&version=" & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "." & My.Application.Info.Version.Build & "." & My.Application.Info.Version.Revision & "&licence=" & User.Username & "&serialkey=" & User.SerialKey, ret))
+                        inifile.Write(DownloadFileWeb(sUrl & "Updates/updates.php?date=" & Date.Now.Year & "-" & Date.Now.Month & "-" & Date.Now.Day & "&time=" & Date.Now.TimeOfDay.ToString & "&version=" & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "." & My.Application.Info.Version.Build & "." & My.Application.Info.Version.Revision & "&licence=" & WebUtility.UrlEncode(User.Username) & "&serialkey=" & WebUtility.UrlEncode(User.SerialKey), ret))
                         inifile.Close()
                         If ret = True Then
                             Aktualizace = DownloadFile(0, PocetStahnutychSouboru)
@@ -122,15 +122,17 @@ Public Class dlgAktualizace
                     Dim SourcePath As String = PRIV_RET.ToString
                     GetPrivateProfileString(Verze, "File" & t & "K", "", PRIV_RET, PRIV_RET.Capacity(), Application.StartupPath & "\Updates\Password.NET Update.ini")
                     Dim Filename As String = PRIV_RET.ToString
-                    DownloadFile = DownloadFile(PocetSouboru, prb1, SourcePath, Filename)
-                    PocetStahnutychSouboru += 1
+                    ' Only a downloaded file is counted; the result is True once any file came.
+                    Dim Stazeno As Boolean = DownloadFile(PocetSouboru, prb1, SourcePath, Filename)
+                    If Stazeno Then PocetStahnutychSouboru += 1
+                    DownloadFile = DownloadFile Or Stazeno
                 Next
             End If
             Dim NovaVerze As String = Space(255)
-            GetPrivateProfileString(Verze, "DalsiVerze", "", PRIV_RET, PRIV_RET.Capacity(), Application.StartupPath & "\Updates\Password.NET Update.ini")
+            GetPrivateProfileString(Verze, "DalsiVerze", "0", PRIV_RET, PRIV_RET.Capacity(), Application.StartupPath & "\Updates\Password.NET Update.ini")
             NovaVerze = PRIV_RET.ToString
             If Not NovaVerze = "0" Then
-                Return DownloadFile(NovaVerze, PocetStahnutychSouboru)
+                Return DownloadFile(NovaVerze, PocetStahnutychSouboru) Or DownloadFile
             End If
         End If
         Return DownloadFile
@@ -139,16 +141,17 @@ Public Class dlgAktualizace
     Private Function DownloadFile(ByVal sURL As String, ByVal pProgress As ProgressBar, ByVal Download_Filename As String, ByVal Save_FileName As String) As Boolean
         Dim bBuffer(999) As Byte
         Dim iBytesRead As Integer
+        Dim iHttpResponse As HttpWebResponse = Nothing
+        Dim iStreamWriter As FileStream = Nothing
         Try
             pProgress.Value = 0
             Dim iHttpRequest As HttpWebRequest = WebRequest.Create(sURL & Download_Filename)
 
-            Dim iHttpResponse As HttpWebResponse = iHttpRequest.GetResponse
-            Dim iStreamWriter As FileStream
+            iHttpResponse = iHttpRequest.GetResponse
             iStreamWriter = New FileStream(CestaVeSlozce(Application.StartupPath, Save_FileName), FileMode.Create)
             Dim iStream As Stream = iHttpRequest.GetResponse.GetResponseStream
 
-            pProgress.Maximum = iHttpResponse.ContentLength
+            pProgress.Maximum = Math.Max(iHttpResponse.ContentLength, 0)
 
             Do
                 iBytesRead = iStream.Read(bBuffer, 0, 1000)
@@ -175,6 +178,10 @@ Public Class dlgAktualizace
         Catch ex As Exception
             MessageBox.Show(Err.Description, "Password.NET", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
+        Finally
+            ' The file and the response are released after an error too.
+            If iStreamWriter IsNot Nothing Then iStreamWriter.Close()
+            If iHttpResponse IsNot Nothing Then iHttpResponse.Close()
         End Try
     End Function
 

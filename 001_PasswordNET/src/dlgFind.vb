@@ -32,6 +32,8 @@ Public Class dlgFind
                     chkPopis.Checked = True
                 End If
                 ZobrazitNajitClick = True
+                ' The button waits for this search to end: DoEvents below would let it start another.
+                btnNajit.Enabled = False
                 ' Earlier results are cleared even if this search finds nothing.
                 frmHesla.lvwZaznamy.Items.Clear()
 OpakovatGenerovaniNahrazky:
@@ -197,6 +199,7 @@ ZaznamNalezen:
                     Application.DoEvents()
 ZaznamNeNalezen:
                 Next
+                btnNajit.Enabled = True
             Else
                 MessageBox.Show("Hledaný text nemůže mít nulovou délku." & vbCrLf & "Zadejte hledaný text.", "Password.NET", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If

@@ -43,7 +43,7 @@ Public Class dlgNastaveni
 
     Private Sub chkCheckUpdate_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkCheckUpdate.CheckedChanged
         'Aktualizace.
-        txtUpdateWeeks.Enabled = Not chkCheckUpdate.Checked
+        txtUpdateWeeks.Enabled = chkCheckUpdate.Checked
     End Sub
 
     ''' <summary>
@@ -227,6 +227,7 @@ Public Class dlgNastaveni
                     vstup = """" & System.Windows.Forms.Application.StartupPath & "\Password.NET.exe"""
                 End If
                 startAfterWindowsStartupKey.SetValue("Password.NET", vstup)
+                startAfterWindowsStartupKey.Close()
             Else
                 Settings.RunAfterStart = 0
                 'Nespouštět po startu.
@@ -235,6 +236,7 @@ Public Class dlgNastaveni
                 startAfterWindowsStartupKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run")
                 ' With False, a missing value does not raise an error.
                 startAfterWindowsStartupKey.DeleteValue("Password.NET", False)
+                startAfterWindowsStartupKey.Close()
 
             End If
             Settings.FileAfterStart = txtSouborPoSpusteni.Text

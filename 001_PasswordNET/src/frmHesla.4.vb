@@ -426,7 +426,9 @@ Nove:
         ' putFile returns "<NULL>" when no file was chosen. In that case nothing is written or
         ' deleted, and the handler just exits.
         If SoubStr <> "<NULL>" Then
-            SoubNicKC = True
+            ' Only a new file is deleted after a failed save; an existing one chosen as the target
+            ' stays as it was.
+            SoubNicKC = Not File.Exists(SoubStr)
             ' An .xml target is written as plain XML without asking for a password. Only .crpf
             ' goes through the password dialog and encryption.
             If System.IO.Path.GetExtension(SoubStr) = ".xml" Then
@@ -440,8 +442,7 @@ Nove:
                 frmUkladani.Owner = Me
                 frmUkladani.ShowDialog()
 
-                ' Cancel goes to the error path, which deletes the chosen file and clears
-                ' pStrHeslaFileName.
+                ' Cancel goes to the error path, which deletes the chosen file if it is new.
                 If frmUkladani.DialogResult = Windows.Forms.DialogResult.Cancel Then
                     GoTo ChybaUlozeni
                 ElseIf frmUkladani.DialogResult = Windows.Forms.DialogResult.Abort Then
@@ -512,14 +513,14 @@ Ulozeno:
         Exit Sub
 
 ChybaUlozeni:
-        ' The target file is deleted only when a name was actually chosen, so that a half-written
-        ' file does not stay under that name.
+        ' The target file is deleted only when a new name was chosen, so that a half-written file
+        ' does not stay under that name. The open file keeps its name.
         If SoubNicKC = True Then
             Try
                 File.Delete(SoubStr)
             Catch Exc As Exception
             End Try
-            pStrHeslaFileName = ""
+            If pStrHeslaFileName = SoubStr Then pStrHeslaFileName = ""
         End If
 
         ' Both flags are set to False, so the data still counts as unsaved after the failure.

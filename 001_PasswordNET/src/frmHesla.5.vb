@@ -240,9 +240,9 @@ OtevreniSouboruchyba:
             FileName = pStrHeslaFileName
         Else
             FileName = putFile()
-            ' Only a file chosen here is deleted after a failed save; an existing file is never
+            ' Only a new file chosen here is deleted after a failed save; an existing file is never
             ' removed.
-            VymazatSouborPoChybe = True
+            VymazatSouborPoChybe = Not File.Exists(FileName)
             If FileName <> "<NULL>" Then
                 If Path.GetExtension(FileName) = ".crpf" Then
                     With New dlgUkladani
@@ -282,7 +282,7 @@ OtevreniSouboruchyba:
                         GoTo UlozeniPuvodnihoSouboruChyba
                     Else
                         If Settings.ShowTrayIcon = 1 Then
-                            NotifyIcon.ShowBalloonTip(1000, "Password.NET", "Vytvořena záloha souboru " & Path.GetFileName(pStrHeslaFileName), ToolTipIcon.Info)
+                            NotifyIcon.ShowBalloonTip(1000, "Password.NET", "Vytvořena záloha souboru " & Path.GetFileName(FileName), ToolTipIcon.Info)
                         End If
                         lblStav.Text = "Soubor zálohy byl uložen."
                         UlozenoZaloha = True
@@ -292,7 +292,7 @@ OtevreniSouboruchyba:
 UlozeniPuvodnihoSouboruChyba:
                     lblStav.Text = "Chyba v ukládání zálohy souboru."
                     If Settings.ShowTrayIcon = 1 Then
-                        NotifyIcon.ShowBalloonTip(1000, "Password.NET", "Chyba v ukládání zálohy souboru " & Path.GetFileName(pStrHeslaFileName), ToolTipIcon.Error)
+                        NotifyIcon.ShowBalloonTip(1000, "Password.NET", "Chyba v ukládání zálohy souboru " & Path.GetFileName(FileName), ToolTipIcon.Error)
                     Else
                         MessageBox.Show("Chyba v ukládání zálohy souboru.", "Password.NET", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End If

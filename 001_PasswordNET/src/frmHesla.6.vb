@@ -168,7 +168,7 @@ Partial Public Class frmHesla
                 Dim pkRegKey As RegistryKey
 
                 ' Otevře klíč.
-                pkRegKey = Registry.ClassesRoot.OpenSubKey(".crpf\shell\open\command", True)
+                pkRegKey = Registry.ClassesRoot.OpenSubKey(".crpf\shell\open\command")
 
                 Try
                     ' Or evaluates both sides, so a missing key makes GetValue throw. The Catch
@@ -188,6 +188,7 @@ Partial Public Class frmHesla
                         FileAssociation()
                     End If
                 End Try
+                If pkRegKey IsNot Nothing Then pkRegKey.Close()
             End If
 
             ' Zmenši, pokud je nastaveno.

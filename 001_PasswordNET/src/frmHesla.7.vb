@@ -135,9 +135,8 @@ Partial Public Class frmHesla
             Return p
          End If
       Next
-      ' This is thrown when the printer lists no Letter size, so the page setup dialog never
-      ' opens.
-      Throw New Exception("Nenalezena požadovaná velikost papíru")
+      ' A printer with no such size (no Letter) keeps its own size.
+      Return ps.PaperSize
    End Function
 
    '--- Nastavení zdroje papíru
@@ -161,11 +160,11 @@ Partial Public Class frmHesla
       ps.PaperSize = GetPaperSize(ps, PaperKind.Letter)
       ps.PaperSource = GetPaperSource(ps, PaperSourceKind.ManualFeed)
       ps.Landscape = True
-      ps.Margins = New Margins(500, 500, 500, 500)
+      ps.Margins = New Margins(50, 50, 50, 50)
 
       dlgPageSetup.AllowMargins = True
-      ' The user cannot set margins below the 500 set on the page above.
-      dlgPageSetup.MinMargins = New Margins(500, 500, 500, 500)
+      ' The user cannot set margins below the 50 (half an inch) set on the page above.
+      dlgPageSetup.MinMargins = New Margins(50, 50, 50, 50)
       dlgPageSetup.AllowOrientation = True
       dlgPageSetup.AllowPaper = True
       dlgPageSetup.AllowPrinter = True

@@ -136,7 +136,7 @@ lblIOError:
                     Else
                         lblBezpecnostniLimit.Text = "Bezpečnostní limit vyprší za " & CStr(Minuta) & ":" & CStr(Vteryna)
                     End If
-                    lblBezpecnostniLimit.ToolTipText = "Bezpečnostní limit vyprší za " & lblBezpecnostniLimit.Text
+                    lblBezpecnostniLimit.ToolTipText = lblBezpecnostniLimit.Text
                 Catch ex As Exception
                 End Try
                 ' The value is decremented after it is displayed, so the lock fires on the tick
@@ -278,8 +278,7 @@ heslo_ok:
         Dim Nyni As DateTime = DateTime.Now
         Dim Limit As DateTime = Tick
         ' With the option set, the clipboard is cleared two minutes after Tick. For example, Tick
-        ' at 10:00:00 clears it on the first tick at or after 10:02:00. The key check below still
-        ' runs in the same tick.
+        ' at 10:00:00 clears it on the first tick at or after 10:02:00, and the tick ends there.
         Limit = Limit.AddSeconds(120)
         If Limit <= Nyni And Settings.ClearClipboard2Min = 1 Then
             Try
@@ -290,6 +289,7 @@ heslo_ok:
             End Try
             LoginPassword = CByte(1)
             tmrSend.Enabled = False
+            Exit Sub
         End If
 
         If GetAsyncKeyState(VK_CONTROL) <> 0 Then
@@ -300,7 +300,7 @@ heslo_ok:
             If keyPressed = -32767 Then
                 GoTo SendPassword
             Else
-                keyPressed = GetAsyncKeyState(Asc("v"))
+                keyPressed = GetAsyncKeyState(Asc("V"))
                 If keyPressed = -32767 Then
                     GoTo SendPassword
                 Else
@@ -312,7 +312,8 @@ heslo_ok:
         End If
 
 SendPassword:
-        If LoginPassword = 1 Then
+        ' No password while the file is locked or once no record is chosen (a new or closed file).
+        If LoginPassword = 1 And Not Zamknuto And Polozka <> 0 Then
             Application.DoEvents()
             Try
                 ' Polozka selects the entry whose password is copied. Locking resets it to 0.
@@ -354,7 +355,7 @@ SendPassword:
                 End If
                 LoginText = ""
             End If
-            keyPressed = GetAsyncKeyState(Asc("c"))
+            keyPressed = GetAsyncKeyState(Asc("C"))
             If keyPressed = -32767 Then
                 Application.DoEvents()
                 LoginText = ""

@@ -55,6 +55,8 @@ Public Class frmNapoveda
 
             Try
                 'Zobrazení náhledu
+                ' The previous picture is released, so its file is no longer held.
+                If frmNahled.picNahled.Image IsNot Nothing Then frmNahled.picNahled.Image.Dispose()
                 frmNahled.Close()
                 ' Closing the default instance disposes it, so Show creates a new preview window
                 ' each time.
@@ -168,6 +170,9 @@ NoveMezi:
                             Nazev = "Nalezení hesla"
                     End Select
 
+                    ' A section whose file can't be read is searched as empty, not with the text before.
+                    FileContents = ""
+                    FileContentsUpper = ""
                     Try
                         'Načtení souborů
                         SR = New StreamReader(CestaObsahAdresar, Kodovani)

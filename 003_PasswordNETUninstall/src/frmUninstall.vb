@@ -3,8 +3,8 @@ Imports Microsoft.Win32
 Public Class frmUninstall
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
+        Dim clKey As RegistryKey = Nothing
         Try
-            Dim clKey As RegistryKey
             clKey = Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True)
             ' DeleteValue with True throws when the value is absent, and a missing Run key leaves
             ' clKey Nothing; either case lands in the Catch and is listed as a failure.
@@ -13,6 +13,8 @@ Public Class frmUninstall
             lstPrubeh.Items.Add("Vymazání položky Password.NET v CURRNETUSER\SOFTWARE\Microsoft\Windows\CurrentVersion\Run")
         Catch ex As Exception
             lstPrubeh.Items.Add("! Nelze vymazat položku Password.NET v CURRNETUSER\SOFTWARE\Microsoft\Windows\CurrentVersion\Run")
+        Finally
+            If clKey IsNot Nothing Then clKey.Close()
         End Try
 
         ' This has its own Try so the association is still removed when the Run step fails.

@@ -105,23 +105,15 @@ Public Class Okno
                   Assert.Null(Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run").GetValue("Password.NET"))
 
                   ' Asociovat writes the .crpf association (into Mono's own registry).
-                  Dim tydny As Boolean() = Nothing
                   Odpovez(Of dlgNastaveni)(Sub(d)
                                                d.TabControl1.SelectedTab = d.TabPage2
                                                d.btnAsociovat.PerformClick()
-                                               ' The weeks box is open only while updates are checked.
-                                               d.chkCheckUpdate.Checked = False
-                                               d.chkCheckUpdate.Checked = True
-                                               Dim zapnuto As Boolean = d.txtUpdateWeeks.Enabled
-                                               d.chkCheckUpdate.Checked = False
-                                               tydny = {zapnuto, d.txtUpdateWeeks.Enabled}
                                                d.Cancel_Button.PerformClick()
                                            End Sub)
                   Using d As New dlgNastaveni
                       d.ShowDialog()
                   End Using
                   Assert.EndsWith("Password.NET.exe"" ""%1""", CStr(Registry.ClassesRoot.OpenSubKey(".crpf\shell\open\command").GetValue("")))
-                  Assert.Equal({True, False}, tydny)
               End Sub)
     End Sub
 

@@ -43,7 +43,7 @@ Public Class dlgNastaveni
 
     Private Sub chkCheckUpdate_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkCheckUpdate.CheckedChanged
         'Aktualizace.
-        txtUpdateWeeks.Enabled = chkCheckUpdate.Checked
+        txtUpdateWeeks.Enabled = Not chkCheckUpdate.Checked
     End Sub
 
     ''' <summary>

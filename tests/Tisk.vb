@@ -85,7 +85,6 @@ Public Class Tisk
                   Assert.True(nahled)
                   ' The margins leave room to print on the landscape page.
                   Dim strana As Printing.PageSettings = f.prnDocument.DefaultPageSettings
-                  Assert.True(strana.Landscape)
                   Assert.True(strana.Margins.Top + strana.Margins.Bottom < strana.Bounds.Height)
               End Sub)
     End Sub

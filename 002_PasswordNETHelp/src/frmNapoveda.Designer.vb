@@ -27,7 +27,7 @@ Partial Class frmNapoveda
         Me.PictureBox1 = New System.Windows.Forms.PictureBox
         Me.btnSoubory = New System.Windows.Forms.Button
         Me.btnZaznamy = New System.Windows.Forms.Button
-        Me.btnPokynyKVYtvareniHesel = New System.Windows.Forms.Button
+        Me.btnPokynyKVytvareniHesel = New System.Windows.Forms.Button
         Me.btnDarovani = New System.Windows.Forms.Button
         Me.btnNajitiHesla = New System.Windows.Forms.Button
         Me.btnHledat = New System.Windows.Forms.Button
@@ -137,22 +137,22 @@ Partial Class frmNapoveda
         Me.btnZaznamy.Text = "Záznamy, kategorie"
         Me.btnZaznamy.UseVisualStyleBackColor = False
         '
-        'btnPokynyKVYtvareniHesel
+        'btnPokynyKVytvareniHesel
         '
-        Me.btnPokynyKVYtvareniHesel.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(184, Byte), Integer), CType(CType(17, Byte), Integer))
-        Me.btnPokynyKVYtvareniHesel.FlatAppearance.BorderColor = System.Drawing.Color.White
-        Me.btnPokynyKVYtvareniHesel.FlatAppearance.BorderSize = 0
-        Me.btnPokynyKVYtvareniHesel.FlatAppearance.MouseDownBackColor = System.Drawing.Color.Moccasin
-        Me.btnPokynyKVYtvareniHesel.FlatAppearance.MouseOverBackColor = System.Drawing.Color.Orange
-        Me.btnPokynyKVYtvareniHesel.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.btnPokynyKVYtvareniHesel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(238, Byte))
-        Me.btnPokynyKVYtvareniHesel.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.btnPokynyKVYtvareniHesel.Location = New System.Drawing.Point(455, 54)
-        Me.btnPokynyKVYtvareniHesel.Name = "btnPokynyKVYtvareniHesel"
-        Me.btnPokynyKVYtvareniHesel.Size = New System.Drawing.Size(74, 38)
-        Me.btnPokynyKVYtvareniHesel.TabIndex = 9
-        Me.btnPokynyKVYtvareniHesel.Text = "Tvorba hesel"
-        Me.btnPokynyKVYtvareniHesel.UseVisualStyleBackColor = False
+        Me.btnPokynyKVytvareniHesel.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(184, Byte), Integer), CType(CType(17, Byte), Integer))
+        Me.btnPokynyKVytvareniHesel.FlatAppearance.BorderColor = System.Drawing.Color.White
+        Me.btnPokynyKVytvareniHesel.FlatAppearance.BorderSize = 0
+        Me.btnPokynyKVytvareniHesel.FlatAppearance.MouseDownBackColor = System.Drawing.Color.Moccasin
+        Me.btnPokynyKVytvareniHesel.FlatAppearance.MouseOverBackColor = System.Drawing.Color.Orange
+        Me.btnPokynyKVytvareniHesel.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnPokynyKVytvareniHesel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(238, Byte))
+        Me.btnPokynyKVytvareniHesel.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.btnPokynyKVytvareniHesel.Location = New System.Drawing.Point(455, 54)
+        Me.btnPokynyKVytvareniHesel.Name = "btnPokynyKVytvareniHesel"
+        Me.btnPokynyKVytvareniHesel.Size = New System.Drawing.Size(74, 38)
+        Me.btnPokynyKVytvareniHesel.TabIndex = 9
+        Me.btnPokynyKVytvareniHesel.Text = "Tvorba hesel"
+        Me.btnPokynyKVytvareniHesel.UseVisualStyleBackColor = False
         '
         'btnDarovani
         '
@@ -221,7 +221,7 @@ Partial Class frmNapoveda
         Me.Controls.Add(Me.btnHledat)
         Me.Controls.Add(Me.btnNajitiHesla)
         Me.Controls.Add(Me.btnDarovani)
-        Me.Controls.Add(Me.btnPokynyKVYtvareniHesel)
+        Me.Controls.Add(Me.btnPokynyKVytvareniHesel)
         Me.Controls.Add(Me.btnZaznamy)
         Me.Controls.Add(Me.btnSoubory)
         Me.Controls.Add(Me.btnGoForward)
@@ -247,7 +247,7 @@ Partial Class frmNapoveda
     Friend WithEvents btnGoForward As System.Windows.Forms.Button
     Friend WithEvents btnSoubory As System.Windows.Forms.Button
     Friend WithEvents btnZaznamy As System.Windows.Forms.Button
-    Friend WithEvents btnPokynyKVYtvareniHesel As System.Windows.Forms.Button
+    Friend WithEvents btnPokynyKVytvareniHesel As System.Windows.Forms.Button
     Friend WithEvents btnDarovani As System.Windows.Forms.Button
     Friend WithEvents btnNajitiHesla As System.Windows.Forms.Button
     Friend WithEvents btnHledat As System.Windows.Forms.Button

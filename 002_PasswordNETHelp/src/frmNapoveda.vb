@@ -63,8 +63,7 @@ Public Class frmNapoveda
                 frmNahled.Show()
                 frmNahled.Text = "Náhled obrázku - " & Path.GetFileName(e.Url.ToString)
                 CestaObrazek = CestaObrazek.Replace("file:///", "")
-                Dim Bitmap = Image.FromFile(CestaObrazek)
-                frmNahled.picNahled.Image = Bitmap
+                frmNahled.picNahled.Image = Image.FromFile(CestaObrazek)
 
                 'Zrušení spuštění adresy
                 e.Cancel = True
@@ -96,7 +95,7 @@ Public Class frmNapoveda
         wbrNapoveda.Navigate(Application.StartupPath & "\zaznamy.htm")
     End Sub
 
-    Private Sub btnPokynyKVytvareniHesel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPokynyKVYtvareniHesel.Click
+    Private Sub btnPokynyKVytvareniHesel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPokynyKVytvareniHesel.Click
         'Pokyny k vytváření hesel
         wbrNapoveda.Navigate(Application.StartupPath & "\tvorbahesel.htm")
     End Sub
@@ -115,7 +114,6 @@ Public Class frmNapoveda
 #Region "Hledání"
     Private Sub btnHledat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHledat.Click
         Dim FileContents As String = ""
-        Dim FileContentsUpper As String = ""
         ' The same code page is used to read the contents files and to write the results page,
         ' whose header declares windows-1250.
         Dim Kodovani As Text.Encoding = GetEncoding("windows-1250")
@@ -172,13 +170,11 @@ NoveMezi:
 
                     ' A section whose file can't be read is searched as empty, not with the text before.
                     FileContents = ""
-                    FileContentsUpper = ""
                     Try
                         'Načtení souborů
                         SR = New StreamReader(CestaObsahAdresar, Kodovani)
                         FileContents = SR.ReadToEnd
                         SR.Close()
-                        FileContentsUpper = FileContents
                     Catch ex As FileNotFoundException
                         MessageBox.Show("Soubor neexistuje." & vbNewLine & vbNewLine & CestaObsahAdresar, "Password.NET", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Catch Ex As Exception
@@ -186,7 +182,7 @@ NoveMezi:
                     End Try
 
                     'Zjištění zda se tam slovo vyskytuje --> nahrazování za nesmyslný výhodný řetězec
-                    If FileContentsUpper.ToString.ToUpper.ToString.Replace(txtHledat.Text.ToUpper, Retezec).ToString <> FileContents.ToString.ToUpper Then
+                    If FileContents.ToUpper.Replace(txtHledat.Text.ToUpper, Retezec) <> FileContents.ToUpper Then
                         ' A section matches when replacing the upper-cased term changes the
                         ' upper-cased text. This makes the search case-insensitive: for "heslo" in
                         ' "Heslo", "HESLO" is replaced and the strings differ.

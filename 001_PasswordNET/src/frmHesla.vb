@@ -41,27 +41,27 @@ Partial Public Class frmHesla
     Friend WithEvents ContentPanel As System.Windows.Forms.ToolStripContentPanel
     Friend WithEvents ToolTip As System.Windows.Forms.ToolTip
 
-#Region "Promìnné"
+#Region "Proměnné"
     ''' <summary>
     ''' -1 matches no column index, so the first click on any column counts as a new sort column.
     ''' </summary>
-    Private sortColumn As Integer = -1 'Slouží ke tøídìní položek v ListView
+    Private sortColumn As Integer = -1 'Slouží ke třídění položek v ListView
     ''' <summary>
     ''' These are fields, not locals, because PrintPage runs once per page and the counters must
     ''' carry over from one page to the next. A preview and a print each run the document again, so
     ''' values left over from one run carry into the next unless they are reset.
     ''' </summary>
-    Private mPage As Integer 'Slouží k zobrazení první strany pøi tisku
-    Private ist As Int16 'Slouží k výpoètùm pri tisku paginace
-    Private jst As Int16 'Slouží k výpoètùm pri tisku paginace
-    Private rS As Single 'Slouží k výpoètùm pri tisku èíslování stran
+    Private mPage As Integer 'Slouží k zobrazení první strany při tisku
+    Private ist As Int16 'Slouží k výpočtům pri tisku paginace
+    Private jst As Int16 'Slouží k výpočtům pri tisku paginace
+    Private rS As Single 'Slouží k výpočtům pri tisku číslování stran
     Private Typ As String
     Private Const VK_CONTROL As Integer = &H11 ' Control key code
-    Private keyPressed As Object 'Ovìøováni stisknuto CTRL+C
+    Private keyPressed As Object 'Ověřováni stisknuto CTRL+C
     ''' <summary>
     ''' WM_COPY asks an edit control to copy its current selection to the clipboard.
     ''' </summary>
-    Private Const WM_COPY As Integer = &H301 'Ovìøováni stisknuto CTRL+C
+    Private Const WM_COPY As Integer = &H301 'Ověřováni stisknuto CTRL+C
     Private cConNewHeslo As New clsHesla
 #End Region
 
@@ -129,7 +129,7 @@ Partial Public Class frmHesla
 #Region "Destruktor"
 
     ''' <summary>
-    ''' 'Uvolnìní z pamìti
+    ''' 'Uvolnění z paměti
     ''' </summary>
     ''' <param name="disposing"></param>
     ''' <remarks></remarks>

@@ -17,7 +17,7 @@ Public Class Zaznamy
         If popis IsNot Nothing Then
             Dim polozka As ListViewItem = f.lvwZaznamy.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = popis)
             polozka.Selected = True
-            GetType(frmHesla).GetMethod("lvwHodnoty_ItemActivate", Skryte).Invoke(f, New Object() {f.lvwZaznamy, EventArgs.Empty})
+            GetType(frmHesla).GetMethod("lvwZaznamy_ItemActivate", Skryte).Invoke(f, New Object() {f.lvwZaznamy, EventArgs.Empty})
         End If
     End Sub
 
@@ -194,7 +194,7 @@ Public Class Zaznamy
                   f.tsmSeraditZaznamyZA.PerformClick()
                   Assert.Equal({"Web", "Hry", "Banka"}, cColHesla.Cast(Of clsHesla)().Select(Function(z) z.Typ).ToArray())
 
-                  Dim sloupec As MethodInfo = GetType(frmHesla).GetMethod("lvwHodnoty_ColumnClick", Skryte)
+                  Dim sloupec As MethodInfo = GetType(frmHesla).GetMethod("lvwZaznamy_ColumnClick", Skryte)
                   sloupec.Invoke(f, New Object() {f.lvwZaznamy, New ColumnClickEventArgs(2)})
                   Assert.Equal(SortOrder.Ascending, f.lvwZaznamy.Sorting)
                   sloupec.Invoke(f, New Object() {f.lvwZaznamy, New ColumnClickEventArgs(2)})

@@ -116,7 +116,7 @@ Public Class dlgAddEdit
             txtUdaj2.Text = sHodnota
         End If
     End Sub
-    Private Sub btnZaznamy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTvorbaHesla.Click
+    Private Sub btnTvorbaHesla_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTvorbaHesla.Click
         BezpecnostniLimit = Settings.LockSec
         If OknoRozbalene = False Then
             OknoRozbalene = True
@@ -353,7 +353,7 @@ Public Class dlgAddEdit
         ' The result is 0-based, so the caller adds 1 for Mid.
         Return CInt(hodnota Mod CUInt(rozsah))
     End Function
-    Private Sub chkCustom_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkCustom.CheckedChanged
+    Private Sub chkCustom_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkCustom.CheckedChanged
         txtCustom.ReadOnly = Not chkCustom.Checked
     End Sub
     Private Sub dlgAddEdit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load

@@ -9,7 +9,7 @@ Public Class dlgNastaveni
     ''' Without a taskbar button the tray is the way back to the window. So when this box is
     ''' unchecked, the tray icon and minimize-to-tray are forced on and locked.
     ''' </summary>
-    Private Sub chbShowInTaskBar_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkShowInTaskBar.CheckedChanged
+    Private Sub chkShowInTaskBar_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkShowInTaskBar.CheckedChanged
         'Hlavní panel
         If chkShowInTaskBar.Checked = True Then
             chkShowTray.Checked = True

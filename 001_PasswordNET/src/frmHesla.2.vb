@@ -64,22 +64,22 @@ Partial Public Class frmHesla
 
     End Sub
 
-    Private Sub lvwHodnoty_ItemActivate(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lvwZaznamy.ItemActivate
+    Private Sub lvwZaznamy_ItemActivate(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lvwZaznamy.ItemActivate
 
         BezpecnostniLimit = Settings.LockSec
 
         Try
 
-            Dim cTemp As String = lvwZaznamy.SelectedItems(0).Text
+            Dim cPopis As String = lvwZaznamy.SelectedItems(0).Text
 
-            Dim cNazov As String = CType(lvwZaznamy.SelectedItems(0).Tag, String)
+            Dim cID As String = CType(lvwZaznamy.SelectedItems(0).Tag, String)
 
             ' cColHesla is indexed from 1 to Count inclusive.
             For lLoop As Int16 = CType(1, Int16) To CType(cColHesla.Count, Int16)
 
                 ' Both the shown description and the ID kept in the item's Tag must match, so
                 ' records with the same description are still told apart.
-                If cColHesla(lLoop).popis = cTemp And cColHesla(lLoop).ID = cNazov Then
+                If cColHesla(lLoop).popis = cPopis And cColHesla(lLoop).ID = cID Then
 
                     Dim cNazovBunky = cColHesla(lLoop).popis
                     Dim cWww = cColHesla(lLoop).stranka
@@ -165,13 +165,13 @@ Partial Public Class frmHesla
 
     End Sub
 
-    Private Sub lvwHodnoty_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lvwZaznamy.MouseClick
+    Private Sub lvwZaznamy_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lvwZaznamy.MouseClick
 
         If e.Button = Windows.Forms.MouseButtons.Right Then
 
             ' Right-click first runs the same activation as a double-click. The context menu then
             ' acts on the record just shown.
-            lvwHodnoty_ItemActivate(lvwZaznamy, e)
+            lvwZaznamy_ItemActivate(lvwZaznamy, e)
 
             cmsZaznamy.Show(lvwZaznamy, e.X, e.Y)
 
@@ -179,7 +179,7 @@ Partial Public Class frmHesla
 
     End Sub
 
-    Private Sub lvwHodnoty_ColumnWidthChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnWidthChangedEventArgs) Handles lvwZaznamy.ColumnWidthChanged
+    Private Sub lvwZaznamy_ColumnWidthChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnWidthChangedEventArgs) Handles lvwZaznamy.ColumnWidthChanged
 
         BezpecnostniLimit = Settings.LockSec
 
@@ -203,7 +203,7 @@ Partial Public Class frmHesla
     ''' <summary>
     ''' Clicking the same column again flips the direction. A new column always starts ascending.
     ''' </summary>
-    Private Sub lvwHodnoty_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles lvwZaznamy.ColumnClick
+    Private Sub lvwZaznamy_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles lvwZaznamy.ColumnClick
 
         BezpecnostniLimit = Settings.LockSec
 

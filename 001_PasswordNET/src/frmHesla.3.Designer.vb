@@ -13,15 +13,15 @@ Partial Class frmHesla
     Friend WithEvents tmrBezpecnostniLimit As System.Windows.Forms.Timer
     Friend WithEvents tsmZamknout As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmNotifyIconZamknout As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents tsmPokynyKVytvareníHesel As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmPokynyKVytvareniHesel As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents tsmAktualizovatProgram As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tmrSend As System.Windows.Forms.Timer
     Friend WithEvents trvKategorie As System.Windows.Forms.TreeView
     Friend WithEvents lblPlatnostDO As System.Windows.Forms.Label
     Friend WithEvents NástrojeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents NasttavToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents NajítHesloToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmNastaveni As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmNajitHeslo As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents tsmPrejitNaPrihlaseni As System.Windows.Forms.ToolStripMenuItem
@@ -42,7 +42,7 @@ Partial Class frmHesla
     Friend WithEvents tsmStrankyProgramu As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmZobrazitTipDne As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator12 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents tsmAktualzovatProgramManualne As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmAktualizovatProgramManualne As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator13 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents lblUlozenoZaloha As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents tsmUpravy As System.Windows.Forms.ToolStripMenuItem

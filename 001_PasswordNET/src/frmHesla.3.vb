@@ -45,7 +45,7 @@ Partial Public Class frmHesla
 
 #Region " Kliknutí na položku "
 
-    Private Sub lblStranka_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmZaznamyPrejitNaPrihlaseni.Click
+    Private Sub tsmZaznamyPrejitNaPrihlaseni_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmZaznamyPrejitNaPrihlaseni.Click
         BezpecnostniLimit = Settings.LockSec
         ' Polozka 0 means no record is selected. cColHesla is indexed from 1, as the loops here
         ' show.
@@ -130,7 +130,7 @@ Partial Public Class frmHesla
 
 #Region " Menu 'Nástroje' >> 'Container' >> &Najít heslo... "
 
-    Private Sub NajítHesloToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NajítHesloToolStripMenuItem1.Click
+    Private Sub tsmNajitHeslo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmNajitHeslo.Click
         BezpecnostniLimit = Settings.LockSec
         Dim dlgSrch As New dlgFind
         dlgSrch.Owner = Me
@@ -143,7 +143,7 @@ Partial Public Class frmHesla
 
 #Region " Menu 'Nástroje' >> 'Container' >> &Nastavení... "
 
-    Private Sub NastaveníToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NasttavToolStripMenuItem.Click
+    Private Sub tsmNastaveni_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmNastaveni.Click
         BezpecnostniLimit = Settings.LockSec
         Dim dlgSttng As New dlgNastaveni
         dlgSttng.Owner = Me
@@ -167,7 +167,7 @@ Partial Public Class frmHesla
 
 #Region " Menu 'Nástroje' >> 'Container' >> Aktualzov&at tuto aplikaci ručně... "
 
-    Private Sub tsmAktualzovatProgramManualne_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmAktualzovatProgramManualne.Click
+    Private Sub tsmAktualizovatProgramManualne_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmAktualizovatProgramManualne.Click
         BezpecnostniLimit = Settings.LockSec
         Try
             OtevritAdresu("http://www.passwordnet.example/download.php")
@@ -211,7 +211,7 @@ Partial Public Class frmHesla
 
 #Region " Menu 'Nápověda' >> 'Container' >> Pokyny k &vytvoření hesla "
 
-    Private Sub tsmPokynyKVytvareníHesel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmPokynyKVytvareníHesel.Click
+    Private Sub tsmPokynyKVytvareniHesel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmPokynyKVytvareniHesel.Click
         BezpecnostniLimit = Settings.LockSec
 
         ' == Zavolání zvnější části nápovědy ==

@@ -65,16 +65,16 @@ Partial Class frmHesla
         Me.ToolStripSeparator14 = New System.Windows.Forms.ToolStripSeparator()
         Me.tsmZobrazitDetaily = New System.Windows.Forms.ToolStripMenuItem()
         Me.NástrojeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.NajítHesloToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmNajitHeslo = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem1 = New System.Windows.Forms.ToolStripSeparator()
-        Me.NasttavToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmNastaveni = New System.Windows.Forms.ToolStripMenuItem()
         Me.NápovědaToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.tsmAktualizovatProgram = New System.Windows.Forms.ToolStripMenuItem()
-        Me.tsmAktualzovatProgramManualne = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmAktualizovatProgramManualne = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator13 = New System.Windows.Forms.ToolStripSeparator()
         Me.tsmNapoveda = New System.Windows.Forms.ToolStripMenuItem()
         Me.tsmDarovani = New System.Windows.Forms.ToolStripMenuItem()
-        Me.tsmPokynyKVytvareníHesel = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmPokynyKVytvareniHesel = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator8 = New System.Windows.Forms.ToolStripSeparator()
         Me.tsmZobrazitTipDne = New System.Windows.Forms.ToolStripMenuItem()
         Me.tsmStrankyProgramu = New System.Windows.Forms.ToolStripMenuItem()
@@ -592,32 +592,32 @@ Partial Class frmHesla
         '
         'NástrojeToolStripMenuItem
         '
-        Me.NástrojeToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NajítHesloToolStripMenuItem1, Me.ToolStripMenuItem1, Me.NasttavToolStripMenuItem})
+        Me.NástrojeToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmNajitHeslo, Me.ToolStripMenuItem1, Me.tsmNastaveni})
         Me.NástrojeToolStripMenuItem.Name = "NástrojeToolStripMenuItem"
         Me.NástrojeToolStripMenuItem.Size = New System.Drawing.Size(60, 20)
         Me.NástrojeToolStripMenuItem.Text = "&Nástroje"
         '
-        'NajítHesloToolStripMenuItem1
+        'tsmNajitHeslo
         '
-        Me.NajítHesloToolStripMenuItem1.Name = "NajítHesloToolStripMenuItem1"
-        Me.NajítHesloToolStripMenuItem1.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.H), System.Windows.Forms.Keys)
-        Me.NajítHesloToolStripMenuItem1.Size = New System.Drawing.Size(186, 22)
-        Me.NajítHesloToolStripMenuItem1.Text = "Na&jít heslo..."
+        Me.tsmNajitHeslo.Name = "tsmNajitHeslo"
+        Me.tsmNajitHeslo.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.H), System.Windows.Forms.Keys)
+        Me.tsmNajitHeslo.Size = New System.Drawing.Size(186, 22)
+        Me.tsmNajitHeslo.Text = "Na&jít heslo..."
         '
         'ToolStripMenuItem1
         '
         Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
         Me.ToolStripMenuItem1.Size = New System.Drawing.Size(183, 6)
         '
-        'NasttavToolStripMenuItem
+        'tsmNastaveni
         '
-        Me.NasttavToolStripMenuItem.Name = "NasttavToolStripMenuItem"
-        Me.NasttavToolStripMenuItem.Size = New System.Drawing.Size(186, 22)
-        Me.NasttavToolStripMenuItem.Text = "&Nastavení..."
+        Me.tsmNastaveni.Name = "tsmNastaveni"
+        Me.tsmNastaveni.Size = New System.Drawing.Size(186, 22)
+        Me.tsmNastaveni.Text = "&Nastavení..."
         '
         'NápovědaToolStripMenuItem
         '
-        Me.NápovědaToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmAktualizovatProgram, Me.tsmAktualzovatProgramManualne, Me.ToolStripSeparator13, Me.tsmNapoveda, Me.tsmDarovani, Me.tsmPokynyKVytvareníHesel, Me.ToolStripSeparator8, Me.tsmZobrazitTipDne, Me.tsmStrankyProgramu, Me.ToolStripSeparator12, Me.tsmOProgramu})
+        Me.NápovědaToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmAktualizovatProgram, Me.tsmAktualizovatProgramManualne, Me.ToolStripSeparator13, Me.tsmNapoveda, Me.tsmDarovani, Me.tsmPokynyKVytvareniHesel, Me.ToolStripSeparator8, Me.tsmZobrazitTipDne, Me.tsmStrankyProgramu, Me.ToolStripSeparator12, Me.tsmOProgramu})
         Me.NápovědaToolStripMenuItem.Name = "NápovědaToolStripMenuItem"
         Me.NápovědaToolStripMenuItem.Size = New System.Drawing.Size(68, 20)
         Me.NápovědaToolStripMenuItem.Text = "Nápo&věda"
@@ -630,11 +630,11 @@ Partial Class frmHesla
         Me.tsmAktualizovatProgram.Size = New System.Drawing.Size(287, 22)
         Me.tsmAktualizovatProgram.Text = "&Aktualizovat program..."
         '
-        'tsmAktualzovatProgramManualne
+        'tsmAktualizovatProgramManualne
         '
-        Me.tsmAktualzovatProgramManualne.Name = "tsmAktualzovatProgramManualne"
-        Me.tsmAktualzovatProgramManualne.Size = New System.Drawing.Size(287, 22)
-        Me.tsmAktualzovatProgramManualne.Text = "Akt&ualzovat program manuálně"
+        Me.tsmAktualizovatProgramManualne.Name = "tsmAktualizovatProgramManualne"
+        Me.tsmAktualizovatProgramManualne.Size = New System.Drawing.Size(287, 22)
+        Me.tsmAktualizovatProgramManualne.Text = "Akt&ualzovat program manuálně"
         '
         'ToolStripSeparator13
         '
@@ -655,11 +655,11 @@ Partial Class frmHesla
         Me.tsmDarovani.Size = New System.Drawing.Size(287, 22)
         Me.tsmDarovani.Text = "&Darování"
         '
-        'tsmPokynyKVytvareníHesel
+        'tsmPokynyKVytvareniHesel
         '
-        Me.tsmPokynyKVytvareníHesel.Name = "tsmPokynyKVytvareníHesel"
-        Me.tsmPokynyKVytvareníHesel.Size = New System.Drawing.Size(287, 22)
-        Me.tsmPokynyKVytvareníHesel.Text = "&Pokyny k vytváření hesel"
+        Me.tsmPokynyKVytvareniHesel.Name = "tsmPokynyKVytvareniHesel"
+        Me.tsmPokynyKVytvareniHesel.Size = New System.Drawing.Size(287, 22)
+        Me.tsmPokynyKVytvareniHesel.Text = "&Pokyny k vytváření hesel"
         '
         'ToolStripSeparator8
         '

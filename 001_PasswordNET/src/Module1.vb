@@ -74,7 +74,7 @@ Module Module1
 
     'Proměnná, která se změní dle toho, zda je již Auto Záloha s daty provedena
     Public UlozenoZaloha As Boolean = True
-    Public UlozenoZalohaCas As Byte = 120
+    Public UlozenoZalohaCas As Byte = ZalohaCas
 
     'Proměnná, která se změní pokud je právě načten soubor
     Public OtevreniLoad As Boolean = False
@@ -167,7 +167,7 @@ Module Module1
 
     End Structure
 
-    'Konstanta pro opětovné uložení záloh za 20 minut
+    'Konstanta pro opětovné uložení záloh za 2 minuty
     Public Const ZalohaCas As Byte = 120
 
     Public Settings As SSettings
@@ -354,8 +354,6 @@ Module Module1
     ''' Nothing is shown unless ShowTrayIcon is 1.
     ''' </summary>
     Public Sub SchrankaStav(Stav As Byte)
-
-        Dim strCLApp As String = Environment.CommandLine
 
         If Settings.ShowTrayIcon = 1 Then
             If Stav = 1 Then

@@ -24,7 +24,7 @@ Public Class dlgAktualizace
                    ByRef lpdwFlags As Integer, ByVal lpszConnectionName As String, ByVal dwNameLen As Integer, ByVal dwReserved As Integer) As Integer
 
     Private Sub dlgAktualizace_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Module1.EnableMenuItem(Module1.GetSystemMenu(Me.Handle, 0), &HF060, 1)
+        Module1.EnableMenuItem(Module1.GetSystemMenu(Me.Handle, 0), SC_CLOSE, MF_GRAYED)
         Me.Show()
         Application.DoEvents()
 

@@ -7,8 +7,7 @@ Public Class dlgFind
     End Property
 
     Private Sub dlgFind_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim m As Integer = GetSystemMenu(Me.Handle, 0)
-        Dim t As Integer = EnableMenuItem(m, 61536, 1)
+        EnableMenuItem(GetSystemMenu(Me.Handle, 0), SC_CLOSE, MF_GRAYED)
     End Sub
     Private Sub Cancel_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel_Button.Click
         BezpecnostniLimit = Settings.LockSec
@@ -47,7 +46,6 @@ OpakovatGenerovaniNahrazky:
                     GoTo OpakovatGenerovaniNahrazky
                 End If
                 Dim cPopis, cTyp, cStranka, cLogin, cPassword, cUdaj1, cUdaj2 As Object
-                Dim cPopisN, cTypN, cStrankaN, cLoginN, cPasswordN, cUdaj1N, cUdaj2N As Object
                 ' Index is Int16, so this loop can only count up to 32767 records.
                 For Index As Int16 = 1 To cColHesla.Count
                     cPopis = cColHesla(Index).popis
@@ -57,49 +55,42 @@ OpakovatGenerovaniNahrazky:
                     cPassword = cColHesla(Index).password
                     cUdaj1 = cColHesla(Index).udaj1
                     cUdaj2 = cColHesla(Index).udaj2
-                    cPopisN = cPopis
-                    cTypN = cTyp
-                    cStrankaN = cStranka
-                    cLoginN = cLogin
-                    cPasswordN = cPassword
-                    cUdaj1N = cUdaj1
-                    cUdaj2N = cUdaj2
                     If chkVelikostPisma.Checked Then
                         If chkPopis.Checked Then
                             ' A changed string means the field contains the search text. For
                             ' example, "mail" in "gmail.com" becomes "g" + code + ".com", which
                             ' differs from the original.
-                            If cPopisN.ToString.Replace(txtNajit.Text, strKodNahrazky).ToString <> cPopis.ToString Then
+                            If cPopis.ToString.Replace(txtNajit.Text, strKodNahrazky) <> cPopis.ToString Then
                                 GoTo ZaznamNalezen
                             End If
                         End If
                         If chkKategorie.Checked Then
-                            If cTypN.ToString.Replace(txtNajit.Text, strKodNahrazky).ToString <> cTyp.ToString Then
+                            If cTyp.ToString.Replace(txtNajit.Text, strKodNahrazky) <> cTyp.ToString Then
                                 GoTo ZaznamNalezen
                             End If
                         End If
                         If chkStranka.Checked Then
-                            If cStrankaN.ToString.Replace(txtNajit.Text, strKodNahrazky).ToString <> cStranka.ToString Then
+                            If cStranka.ToString.Replace(txtNajit.Text, strKodNahrazky) <> cStranka.ToString Then
                                 GoTo ZaznamNalezen
                             End If
                         End If
                         If chkLogin.Checked Then
-                            If cLoginN.ToString.Replace(txtNajit.Text, strKodNahrazky).ToString <> cLogin.ToString Then
+                            If cLogin.ToString.Replace(txtNajit.Text, strKodNahrazky) <> cLogin.ToString Then
                                 GoTo ZaznamNalezen
                             End If
                         End If
                         If chkPassword.Checked Then
-                            If cPasswordN.ToString.Replace(txtNajit.Text, strKodNahrazky).ToString <> cPassword.ToString Then
+                            If cPassword.ToString.Replace(txtNajit.Text, strKodNahrazky) <> cPassword.ToString Then
                                 GoTo ZaznamNalezen
                             End If
                         End If
                         If chkUdaj1.Checked Then
-                            If cUdaj1N.ToString.Replace(txtNajit.Text, strKodNahrazky).ToString <> cUdaj1.ToString Then
+                            If cUdaj1.ToString.Replace(txtNajit.Text, strKodNahrazky) <> cUdaj1.ToString Then
                                 GoTo ZaznamNalezen
                             End If
                         End If
                         If chkUdaj2.Checked Then
-                            If cUdaj2N.ToString.Replace(txtNajit.Text, strKodNahrazky).ToString <> cUdaj2.ToString Then
+                            If cUdaj2.ToString.Replace(txtNajit.Text, strKodNahrazky) <> cUdaj2.ToString Then
                                 GoTo ZaznamNalezen
                             End If
                         End If
@@ -107,37 +98,37 @@ OpakovatGenerovaniNahrazky:
                         If chkPopis.Checked Then
                             ' Both sides are uppercased, so only the substitution can change the
                             ' string. A difference in letter case alone never counts as a match.
-                            If cPopisN.ToString.ToUpper.ToString.Replace(txtNajit.Text.ToUpper, strKodNahrazky).ToString <> cPopis.ToString.ToUpper Then
+                            If cPopis.ToString.ToUpper.Replace(txtNajit.Text.ToUpper, strKodNahrazky) <> cPopis.ToString.ToUpper Then
                                 GoTo ZaznamNalezen
                             End If
                         End If
                         If chkKategorie.Checked Then
-                            If cTypN.ToString.ToUpper.ToString.Replace(txtNajit.Text.ToUpper, strKodNahrazky).ToString <> cTyp.ToString.ToUpper Then
+                            If cTyp.ToString.ToUpper.Replace(txtNajit.Text.ToUpper, strKodNahrazky) <> cTyp.ToString.ToUpper Then
                                 GoTo ZaznamNalezen
                             End If
                         End If
                         If chkStranka.Checked Then
-                            If cStrankaN.ToString.ToUpper.ToString.Replace(txtNajit.Text.ToUpper, strKodNahrazky).ToString <> cStranka.ToString.ToUpper Then
+                            If cStranka.ToString.ToUpper.Replace(txtNajit.Text.ToUpper, strKodNahrazky) <> cStranka.ToString.ToUpper Then
                                 GoTo ZaznamNalezen
                             End If
                         End If
                         If chkLogin.Checked Then
-                            If cLoginN.ToString.ToUpper.ToString.Replace(txtNajit.Text.ToUpper, strKodNahrazky).ToString <> cLogin.ToString.ToUpper Then
+                            If cLogin.ToString.ToUpper.Replace(txtNajit.Text.ToUpper, strKodNahrazky) <> cLogin.ToString.ToUpper Then
                                 GoTo ZaznamNalezen
                             End If
                         End If
                         If chkPassword.Checked Then
-                            If cPasswordN.ToString.ToUpper.ToString.Replace(txtNajit.Text.ToUpper, strKodNahrazky).ToString <> cPassword.ToString.ToUpper Then
+                            If cPassword.ToString.ToUpper.Replace(txtNajit.Text.ToUpper, strKodNahrazky) <> cPassword.ToString.ToUpper Then
                                 GoTo ZaznamNalezen
                             End If
                         End If
                         If chkUdaj1.Checked Then
-                            If cUdaj1N.ToString.ToUpper.ToString.Replace(txtNajit.Text.ToUpper, strKodNahrazky).ToString <> cUdaj1.ToString.ToUpper Then
+                            If cUdaj1.ToString.ToUpper.Replace(txtNajit.Text.ToUpper, strKodNahrazky) <> cUdaj1.ToString.ToUpper Then
                                 GoTo ZaznamNalezen
                             End If
                         End If
                         If chkUdaj2.Checked Then
-                            If cUdaj2N.ToString.ToUpper.ToString.Replace(txtNajit.Text.ToUpper, strKodNahrazky).ToString <> cUdaj2.ToString.ToUpper Then
+                            If cUdaj2.ToString.ToUpper.Replace(txtNajit.Text.ToUpper, strKodNahrazky) <> cUdaj2.ToString.ToUpper Then
                                 GoTo ZaznamNalezen
                             End If
                         End If
@@ -150,8 +141,7 @@ ZaznamNalezen:
                     ' the search continues with the next one.
                     Try
                         lvwPolozky = New System.Windows.Forms.ListViewItem(cColHesla(Index).popis.ToString)
-                        Dim intTypIkony As Integer = 0
-                        lvwPolozky.ImageIndex = intTypIkony
+                        lvwPolozky.ImageIndex = 0
                         Try
                             lvwPolozky.Tag = cColHesla(Index).ID
                             lvwPolozky.SubItems.Add(cStranka)
@@ -169,7 +159,7 @@ ZaznamNalezen:
                             If cColHesla(Index).PlatnostDo <> 0 Then
                                 Dim dtmExpirace As Date = Date.FromBinary(cColHesla(Index).PlatnostDo)
                                 ' An expiry on or before today's date marks the row red.
-                                If CDate(dtmExpirace) <= Date.Now.Date Then
+                                If dtmExpirace <= Date.Now.Date Then
                                     frmHesla.lvwZaznamy.Items.Add(lvwPolozky).BackColor = System.Drawing.Color.Red
                                 Else
                                     ' The expiry is moved back by ShowPasswordExpirationDay days.
@@ -178,7 +168,7 @@ ZaznamNalezen:
                                     ' 2 it lands tomorrow, and the row stays plain.
                                     If Settings.ShowPasswordExpirationDay > 0 Then
                                         dtmExpirace = dtmExpirace.AddDays(-Settings.ShowPasswordExpirationDay)
-                                        If CDate(dtmExpirace) <= Date.Now.Date Then
+                                        If dtmExpirace <= Date.Now.Date Then
                                             frmHesla.lvwZaznamy.Items.Add(lvwPolozky).BackColor = System.Drawing.Color.Orange
                                         Else
                                             frmHesla.lvwZaznamy.Items.Add(lvwPolozky)

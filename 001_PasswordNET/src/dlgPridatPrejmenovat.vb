@@ -20,7 +20,7 @@ Public Class dlgPridatPrejmenovat
 
     Private Sub dlgPridatPrejmenovat_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Greys out the system-menu Close command, so only OK or Cancel end the dialog.
-        EnableMenuItem(GetSystemMenu(Me.Handle, 0), &HF060, 1)
+        EnableMenuItem(GetSystemMenu(Me.Handle, 0), SC_CLOSE, MF_GRAYED)
     End Sub
 
 End Class

@@ -17,7 +17,7 @@ Public Class dlgTipOfTheDay
     Private Sub dlgUpozorneni_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Greys out Close (SC_CLOSE) in the window's system menu, leaving OK as the way to close
         ' the dialog so the setting is saved and the timer reset.
-        EnableMenuItem(GetSystemMenu(Me.Handle, 0), &HF060&, &H1&)
+        EnableMenuItem(GetSystemMenu(Me.Handle, 0), SC_CLOSE, MF_GRAYED)
 
         If Settings.ShowTip = 1 Then chbShowTip.Checked = True Else chbShowTip.Checked = False
 

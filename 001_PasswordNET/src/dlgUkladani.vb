@@ -10,7 +10,7 @@ Public Class dlgUkladani
 
     Private Sub dlgUkladani_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Zakaz aplikace klavesove zkratky Alt+F4.
-        EnableMenuItem(GetSystemMenu(Me.Handle, 0), 61536, 1)
+        EnableMenuItem(GetSystemMenu(Me.Handle, 0), SC_CLOSE, MF_GRAYED)
         ' An empty list closes the dialog at once with Abort rather than Cancel, so the caller can
         ' tell it apart from a user cancel and skip saving.
         If cColHesla.Count > 0 Then

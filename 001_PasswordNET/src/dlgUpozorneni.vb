@@ -17,6 +17,6 @@ Public Class dlgUpozorneni
 
     Private Sub dlgUpozorneni_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Zakaz aplikace klavesove zkratky Alt+F4.
-        EnableMenuItem(GetSystemMenu(Me.Handle, 0), 61536, 1)
+        EnableMenuItem(GetSystemMenu(Me.Handle, 0), SC_CLOSE, MF_GRAYED)
     End Sub
 End Class

@@ -17,10 +17,7 @@ Public Class dlgZadejHeslo
     End Sub
 
     Private Sub dlgZadejHeslo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim zavrit As Integer, menu As Integer
-        zavrit = 61536
-        menu = GetSystemMenu(Me.Handle, 0)
-        EnableMenuItem(menu, zavrit, 1)
+        EnableMenuItem(GetSystemMenu(Me.Handle, 0), SC_CLOSE, MF_GRAYED)
         ' Cleared on load so the field starts empty whatever the control held.
         PasswordCheckControl.SelPassword = ""
     End Sub

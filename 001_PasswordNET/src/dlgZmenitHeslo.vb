@@ -49,10 +49,7 @@ Public Class dlgZmenitHeslo
     End Sub
 
     Private Sub dlgZmenitHeslo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim zavrit As Integer, menu As Integer
-        zavrit = 61536
-        menu = GetSystemMenu(Me.Handle, 0)
-        EnableMenuItem(menu, zavrit, 1)
+        EnableMenuItem(GetSystemMenu(Me.Handle, 0), SC_CLOSE, MF_GRAYED)
 
         ' Also checked on load, closing before any input.
         If cColHesla.Count = 0 Then

@@ -455,16 +455,16 @@ Nove:
 
 
                 'Zálohování
-                Dim kC_MemoryStream2 As New System.IO.MemoryStream
-                Dim kC_ZalohaFileName As String = ""
+                Dim BufferZaloha As New System.IO.MemoryStream
+                Dim ZalohaSoubor As String = ""
 
 
                 ' The backup is written before the main file. A failed backup only reports the
                 ' error and then falls through to SaveFile, so the main save still runs.
-                If saveXML(kC_MemoryStream2) = True Then
-                    ZalohaFileName(kC_ZalohaFileName, SoubStr)
+                If saveXML(BufferZaloha) = True Then
+                    ZalohaFileName(ZalohaSoubor, SoubStr)
 
-                    If objCryptRSA.EncryptRSA(kC_MemoryStream2, kC_ZalohaFileName, Password, prbPrubeh) = True Then
+                    If objCryptRSA.EncryptRSA(BufferZaloha, ZalohaSoubor, Password, prbPrubeh) = True Then
                         If Settings.ShowTrayIcon = 1 Then
                             NotifyIcon.ShowBalloonTip(1000, "Password.NET", "Vytvořena záloha souboru " & System.IO.Path.GetFileName(SoubStr), ToolTipIcon.Info)
                         End If
@@ -472,7 +472,7 @@ Nove:
                         UlozenoZaloha = True
                         ' The backup timer value is reset to 120 after a backup attempt, whether
                         ' it succeeded or failed.
-                        UlozenoZalohaCas = 120
+                        UlozenoZalohaCas = ZalohaCas
                         GoTo SaveFile
                     End If
                 End If
@@ -486,15 +486,15 @@ Zaloha1:
                     MessageBox.Show("Chyba v ukládání zálohy souboru.", "Password.NET", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End If
                 UlozenoZaloha = False
-                UlozenoZalohaCas = 120
+                UlozenoZalohaCas = ZalohaCas
                 'Konec chybového hlášení zálohy
 
 
 SaveFile:
-                Dim kC_MemoryStream As New System.IO.MemoryStream
+                Dim Buffer As New System.IO.MemoryStream
 
-                If saveXML(kC_MemoryStream) = True Then
-                    If objCryptRSA.EncryptRSA(kC_MemoryStream, SoubStr, Password, prbPrubeh) = True Then
+                If saveXML(Buffer) = True Then
+                    If objCryptRSA.EncryptRSA(Buffer, SoubStr, Password, prbPrubeh) = True Then
 ' The .xml branch jumps here after saveXML succeeds. From then on the new name becomes the current
 ' file and both saved flags are set.
 Ulozeno:
@@ -535,19 +535,19 @@ ChybaUlozeni:
 
         BezpecnostniLimit = Settings.LockSec
 
-        Dim kC_MemoryStream2 As New System.IO.MemoryStream
-        Dim kC_ZalohaFileName As String = ""
+        Dim BufferZaloha As New System.IO.MemoryStream
+        Dim ZalohaSoubor As String = ""
 
-        If saveXML(kC_MemoryStream2) = True Then
-            ZalohaFileName(kC_ZalohaFileName, pStrHeslaFileName)
+        If saveXML(BufferZaloha) = True Then
+            ZalohaFileName(ZalohaSoubor, pStrHeslaFileName)
 
-            If objCryptRSA.EncryptRSA(kC_MemoryStream2, kC_ZalohaFileName, Password, prbPrubeh) = True Then
+            If objCryptRSA.EncryptRSA(BufferZaloha, ZalohaSoubor, Password, prbPrubeh) = True Then
                 If Settings.ShowTrayIcon = 1 Then
                     NotifyIcon.ShowBalloonTip(1000, "Password.NET", "Vytvořena záloha souboru " & System.IO.Path.GetFileName(pStrHeslaFileName), ToolTipIcon.Info)
                 End If
                 lblStav.Text = "Soubor zálohy byl uložen."
                 UlozenoZaloha = True
-                UlozenoZalohaCas = 120
+                UlozenoZalohaCas = ZalohaCas
                 Exit Sub
             End If
         End If
@@ -559,7 +559,7 @@ ChybaUlozeni:
             MessageBox.Show("Chyba v ukládání zálohy souboru.", "Password.NET", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
         UlozenoZaloha = False
-        UlozenoZalohaCas = 120
+        UlozenoZalohaCas = ZalohaCas
 
     End Sub
 

@@ -8,7 +8,7 @@ Partial Public Class frmHesla
 #Region "Form prace"
 
     Private Sub tsmZmenitHeslo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmZmenitHeslo.Click
-        Dim answerStr As String
+        Dim ZalohaSoubor As String
         Dim Buffer As MemoryStream
         With New dlgZmenitHeslo
             .Owner = Me
@@ -21,9 +21,9 @@ Partial Public Class frmHesla
                     Buffer = New MemoryStream
                     'Zálohování souboru "hesla.crpf" kvůli možnosti obnovení
                     If saveXML(Buffer) Then
-                        answerStr = ""
-                        ZalohaFileName(answerStr, pStrHeslaFileName)
-                        If Not objCryptRSA.EncryptRSA(Buffer, answerStr, Password, prbPrubeh) Then
+                        ZalohaSoubor = ""
+                        ZalohaFileName(ZalohaSoubor, pStrHeslaFileName)
+                        If Not objCryptRSA.EncryptRSA(Buffer, ZalohaSoubor, Password, prbPrubeh) Then
                             GoTo UlozeniPuvodnihoSouboruChyba
                         Else
                             If Settings.ShowTrayIcon = 1 Then
@@ -31,7 +31,7 @@ Partial Public Class frmHesla
                             End If
                             lblStav.Text = "Soubor zálohy byl uložen."
                             UlozenoZaloha = True
-                            UlozenoZalohaCas = 120
+                            UlozenoZalohaCas = ZalohaCas
                         End If
                     Else
 UlozeniPuvodnihoSouboruChyba:
@@ -42,7 +42,7 @@ UlozeniPuvodnihoSouboruChyba:
                             MessageBox.Show("Chyba v ukládání zálohy souboru.", "Password.NET", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         End If
                         UlozenoZaloha = False
-                        UlozenoZalohaCas = 120
+                        UlozenoZalohaCas = ZalohaCas
                     End If
 
                     Buffer = New MemoryStream
@@ -74,8 +74,8 @@ UlozeniPuvodnihoSouboruChyba2:
 
         ' ShellExecuteEx requires cbSize to hold the size of the structure.
         SEI.cbSize = Runtime.InteropServices.Marshal.SizeOf(SEI)
-        SEI.fMask = &H44C
-        SEI.hwnd = Me.Handle.ToInt32()
+        SEI.fMask = SEE_MASK_NOCLOSEPROCESS Or SEE_MASK_INVOKEIDLIST Or SEE_MASK_FLAG_NO_UI
+        SEI.hwnd = Me.Handle
         ' The "properties" verb opens the shell's property sheet for the current file.
         SEI.lpVerb = "properties"
         SEI.lpFile = pStrHeslaFileName
@@ -89,7 +89,6 @@ UlozeniPuvodnihoSouboruChyba2:
     Private Sub OtevreniSouboru(Optional ByVal pStrNewFileName As String = "")
         Dim Buffer As MemoryStream
         Dim i As Short
-        Dim s As String
         Dim d As Date
         Dim h As Short
 
@@ -176,7 +175,6 @@ OtevreniSouboruchyba:
             If cColHesla.Count > 0 Then
                 h = 0
                 For i = 1 To cColHesla.Count
-                    s = cColHesla.Item(i).popis
                     Try
                         If cColHesla.Item(i).PlatnostDo <> 0 Then
                             Try
@@ -276,9 +274,9 @@ OtevreniSouboruchyba:
                 Dim Buffer As New MemoryStream
                 'Zálohování souboru "hesla.crpf" kvůli možnosti obnovení
                 If saveXML(Buffer) Then
-                    Dim answerStr As String = ""
-                    ZalohaFileName(answerStr, FileName)
-                    If Not objCryptRSA.EncryptRSA(Buffer, answerStr, Password, prbPrubeh) Then
+                    Dim ZalohaSoubor As String = ""
+                    ZalohaFileName(ZalohaSoubor, FileName)
+                    If Not objCryptRSA.EncryptRSA(Buffer, ZalohaSoubor, Password, prbPrubeh) Then
                         GoTo UlozeniPuvodnihoSouboruChyba
                     Else
                         If Settings.ShowTrayIcon = 1 Then
@@ -286,7 +284,7 @@ OtevreniSouboruchyba:
                         End If
                         lblStav.Text = "Soubor zálohy byl uložen."
                         UlozenoZaloha = True
-                        UlozenoZalohaCas = 120
+                        UlozenoZalohaCas = ZalohaCas
                     End If
                 Else
 UlozeniPuvodnihoSouboruChyba:
@@ -297,7 +295,7 @@ UlozeniPuvodnihoSouboruChyba:
                         MessageBox.Show("Chyba v ukládání zálohy souboru.", "Password.NET", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End If
                     UlozenoZaloha = False
-                    UlozenoZalohaCas = 120
+                    UlozenoZalohaCas = ZalohaCas
                 End If
 
                 ' A fresh stream is needed because the first one has already been written and
@@ -377,8 +375,8 @@ UlozeniPuvodnihoSouboru:
             Dim udaj1string As String = ""
             Dim udaj2string As String = ""
             Dim datumstring As String = ""
-            Dim datum As Long
-            Dim heslottime As Long
+            Dim noveID As Long
+            Dim platnost As Long
 
             ' Writing leaves the stream at its end, so it must be rewound before XmlDocument can
             ' read it.
@@ -430,16 +428,16 @@ UlozeniPuvodnihoSouboru:
                     If Len(datumstring) <> 0 Then
                         ' A non-numeric platnostdo throws here, and the catch below makes the
                         ' whole load fail, not just this record.
-                        heslottime = Convert.ToInt64(datumstring)
+                        platnost = Convert.ToInt64(datumstring)
                     Else
-                        heslottime = 0
+                        platnost = 0
                     End If
 
                     ' This value is not read from the file; a new Rnd number between 0 and just
                     ' under 1e18 is drawn for every record on every load.
-                    datum = CLng(Rnd(Rnd(1.0E+18F)) * 1.0E+18F)
+                    noveID = CLng(Rnd(Rnd(1.0E+18F)) * 1.0E+18F)
 
-                    cColHesla.Add(New clsHesla(typestring, datum, pagestring, popisstring, loginstring, passwordstring, udaj1string, udaj2string, heslottime))
+                    cColHesla.Add(New clsHesla(typestring, noveID, pagestring, popisstring, loginstring, passwordstring, udaj1string, udaj2string, platnost))
                 Loop While nodeIterator.Current.MoveToNextAttribute()
             End While
 
@@ -508,8 +506,8 @@ UlozeniPuvodnihoSouboru:
         End Try
     End Function
 
-    Private Function saveXML(ByRef iFileName As MemoryStream) As Boolean
-        Dim xtr As XmlTextWriter = New XmlTextWriter(iFileName, System.Text.Encoding.GetEncoding("windows-1250"))
+    Private Function saveXML(ByRef Buffer As MemoryStream) As Boolean
+        Dim xtr As XmlTextWriter = New XmlTextWriter(Buffer, System.Text.Encoding.GetEncoding("windows-1250"))
 
         ' No indentation for the copy that is encrypted; openXML does not depend on whitespace.
         xtr.Formatting = System.Xml.Formatting.None

@@ -1,18 +1,12 @@
 #Region " + Přídavné jmenné prostory "
 
 Imports System.Drawing.Printing
-Imports clsHesla
-Imports Utility
 Imports System.Runtime.InteropServices
 
 #End Region
 
 Partial Public Class frmHesla
    Inherits System.Windows.Forms.Form
-
-#Region " + Pole "
-
-#End Region
 
 #Region " + Metody "
 
@@ -21,7 +15,7 @@ Partial Public Class frmHesla
       ' This local Typ hides the form's Typ field, and the sort leaves that field unchanged.
       Dim Typ, Popis, Stranka, sLogin, sPassword, sExtra1, sExtra2, sPlatnost As String
       ' The counters are Short, so the collection can hold at most 32767 records.
-      Dim I, J, K, L, N, M As Short
+      Dim I, J, L, M As Short
       Dim rS As Boolean
 
       If AZ Then      '--- Vzestupně
@@ -152,7 +146,7 @@ Partial Public Class frmHesla
       Return ps.PaperSource
    End Function
 
-   Private Sub tsmNastaveniTisku_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmVzhledStranky.Click
+   Private Sub tsmVzhledStranky_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmVzhledStranky.Click
       BezpecnostniLimit = Settings.LockSec
 
       Dim ps As PageSettings = prnDocument.DefaultPageSettings
@@ -251,7 +245,7 @@ Partial Public Class frmHesla
       Typ = Nothing
    End Sub
 
-   Private Sub tsbPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbTisk.Click
+   Private Sub tsbTisk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbTisk.Click
       BezpecnostniLimit = Settings.LockSec
 
       ' This prints at once, with no printer dialog, using the document's current settings.

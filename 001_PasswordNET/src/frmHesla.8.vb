@@ -72,7 +72,7 @@ Partial Public Class frmHesla
                     ' UlozenoZalohaCas is a Byte and is reset to 120 whenever it reaches 0, so it
                     ' never goes below zero. For example, 120 becomes 119 on the first tick and
                     ' shows "1:59".
-                    UlozenoZalohaCas -= CByte(1)
+                    UlozenoZalohaCas -= 1
                     Dim Minuta As Byte = CByte(UlozenoZalohaCas \ 60)
                     Dim Vteryna As Byte = CByte(UlozenoZalohaCas - Minuta * 60)
                     ' Pads the seconds to two digits, so 65 shows as "1:05" and not "1:5".
@@ -88,22 +88,22 @@ Partial Public Class frmHesla
                     If UlozenoZalohaCas <= 0 Then
                         Dim mStream As New System.IO.MemoryStream()
                         If saveXML(mStream) = True Then
-                            Dim objCipherZalohaFileFullPath As String = ""
-                            ZalohaFileName(objCipherZalohaFileFullPath, pStrHeslaFileName)
-                            If objCryptRSA.EncryptRSA(mStream, objCipherZalohaFileFullPath, Password, prbPrubeh) = False Then
-                                GoTo lblIOError
+                            Dim ZalohaSoubor As String = ""
+                            ZalohaFileName(ZalohaSoubor, pStrHeslaFileName)
+                            If objCryptRSA.EncryptRSA(mStream, ZalohaSoubor, Password, prbPrubeh) = False Then
+                                GoTo ChybaZalohy
                             Else
                                 If Settings.ShowTrayIcon = 1 Then NotifyIcon.ShowBalloonTip(1000, "Password.NET", "Vytvořena záloha souboru " & Path.GetFileName(pStrHeslaFileName), ToolTipIcon.Info)
                                 lblStav.Text = "Soubor zálohy byl uložen."
                                 UlozenoZaloha = True
-                                UlozenoZalohaCas = CByte(120)
+                                UlozenoZalohaCas = ZalohaCas
                             End If
                         Else
-lblIOError:
+ChybaZalohy:
                             lblStav.Text = "Chyba v ukládání zálohy souboru."
                             If Settings.ShowTrayIcon = 1 Then NotifyIcon.ShowBalloonTip(1000, "Password.NET", "Chyba v ukládání zálohy souboru " & Path.GetFileName(pStrHeslaFileName), ToolTipIcon.Error) Else MessageBox.Show("Chyba v ukládání zálohy souboru.", "Password.NET", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             UlozenoZaloha = False
-                            UlozenoZalohaCas = CByte(120)
+                            UlozenoZalohaCas = ZalohaCas
                         End If
                     End If
                 Else
@@ -141,7 +141,7 @@ lblIOError:
                 End Try
                 ' The value is decremented after it is displayed, so the lock fires on the tick
                 ' after "0:00" is shown. That is LockSec + 1 ticks after a reset.
-                BezpecnostniLimit -= CShort(1)
+                BezpecnostniLimit -= 1
                 If BezpecnostniLimit < 0 Then
                     lblBezpecnostniLimit.Text = "Bezpečnostní limit vypršel"
                     tsmZamknout_Click(sender, e)
@@ -178,7 +178,7 @@ lblIOError:
             tsmNotifyIconZamknout.Enabled = False
 
             lblUlozenoZaloha.Visible = False
-            UlozenoZalohaCas = CByte(120)
+            UlozenoZalohaCas = ZalohaCas
         End If
     End Sub
     ''' <summary>
@@ -196,22 +196,22 @@ lblIOError:
         If UlozenoZaloha = False Then
             Dim mStream As New System.IO.MemoryStream()
             If saveXML(mStream) = True Then
-                Dim objCipherZalohaFileFullPath As String = ""
-                ZalohaFileName(objCipherZalohaFileFullPath, pStrHeslaFileName)
-                If objCryptRSA.EncryptRSA(mStream, objCipherZalohaFileFullPath, Password, prbPrubeh) = False Then
-                    GoTo lblIOError
+                Dim ZalohaSoubor As String = ""
+                ZalohaFileName(ZalohaSoubor, pStrHeslaFileName)
+                If objCryptRSA.EncryptRSA(mStream, ZalohaSoubor, Password, prbPrubeh) = False Then
+                    GoTo ChybaZalohy
                 Else
                     If Settings.ShowTrayIcon = 1 Then NotifyIcon.ShowBalloonTip(1000, "Password.NET", "Vytvořena záloha souboru " & Path.GetFileName(pStrHeslaFileName), ToolTipIcon.Info)
                     lblStav.Text = "Soubor zálohy byl uložen."
                     UlozenoZaloha = True
-                    UlozenoZalohaCas = CByte(120)
+                    UlozenoZalohaCas = ZalohaCas
                 End If
             Else
-lblIOError:
+ChybaZalohy:
                 lblStav.Text = "Chyba v ukládání zálohy souboru."
                 If Settings.ShowTrayIcon = 1 Then NotifyIcon.ShowBalloonTip(1000, "Password.NET", "Chyba v ukládání zálohy souboru " & Path.GetFileName(pStrHeslaFileName), ToolTipIcon.Error) Else MessageBox.Show("Chyba v ukládání zálohy souboru.", "Password.NET", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 UlozenoZaloha = False
-                UlozenoZalohaCas = CByte(120)
+                UlozenoZalohaCas = ZalohaCas
             End If
         End If
         ' The password in use is kept so the one entered in the dialog can be compared against it.
@@ -243,7 +243,7 @@ lblIOError:
         pStrHeslaFileName = ""
         Ulozeno = True
         UlozenoZaloha = True
-        Polozka = CShort(0)
+        Polozka = 0
 
         AktualizaceKategoriefrmHeslafrmOkno()
         AktualizaceHodnotyfrmHeslafrmOkno(True)
@@ -287,7 +287,7 @@ heslo_ok:
             Catch ex As Exception
                 SchrankaStav(4)
             End Try
-            LoginPassword = CByte(1)
+            LoginPassword = 1
             tmrSend.Enabled = False
             Exit Sub
         End If
@@ -322,7 +322,7 @@ SendPassword:
             Catch ex As Exception
                 SchrankaStav(6)
             End Try
-            LoginPassword = CByte(2)
+            LoginPassword = 2
         ElseIf LoginPassword = 2 Then
             Application.DoEvents()
             Try
@@ -331,7 +331,7 @@ SendPassword:
             Catch ex As Exception
                 SchrankaStav(4)
             End Try
-            LoginPassword = CByte(1)
+            LoginPassword = 1
             tmrSend.Enabled = False
         End If
     End Sub

@@ -47,5 +47,51 @@ Partial Class frmHesla
     Friend WithEvents lblPassword As System.Windows.Forms.Label
     Friend WithEvents lblUdaj2 As System.Windows.Forms.Label
     Friend WithEvents lblUdaj1 As System.Windows.Forms.Label
+    Friend WithEvents lblLogin As System.Windows.Forms.Label
+    Friend WithEvents lblStranka As System.Windows.Forms.Label
+    Friend WithEvents imlLarge As System.Windows.Forms.ImageList
+    Friend WithEvents prnDocument As System.Drawing.Printing.PrintDocument
+    Friend WithEvents dlgPrintPreview As System.Windows.Forms.PrintPreviewDialog
+    Friend WithEvents tsmNahled As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents dlgPrint As System.Windows.Forms.PrintDialog
+    Friend WithEvents dlgPageSetup As System.Windows.Forms.PageSetupDialog
+    Friend WithEvents lblBezpecnostniLimit As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents tmrBezpecnostniLimit As System.Windows.Forms.Timer
+    Friend WithEvents tsmZamknout As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmNotifyIconZamknout As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmPokynyKVytvareniHesel As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmAktualizovatProgram As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tmrSend As System.Windows.Forms.Timer
+    Friend WithEvents trvKategorie As System.Windows.Forms.TreeView
+    Friend WithEvents lblPlatnostDO As System.Windows.Forms.Label
+    Friend WithEvents NástrojeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmNastaveni As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmNajitHeslo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmPrejitNaPrihlaseni As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmDuplikovatZ As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmZaznamyDuplikovatZ As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmZaznamyPrejitNaPrihlaseni As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmVlastnosti As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tmrGetClipboard As System.Windows.Forms.Timer
+    Friend WithEvents cmsKategorie As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents tsmKategoriePrejmenovatK As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmKategorieOdstranitK As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmKategorie As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmPrejmenovatK As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmOdstranitK As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmStrankyProgramu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmZobrazitTipDne As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator12 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsmAktualizovatProgramManualne As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator13 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents lblUlozenoZaloha As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents tsmUpravy As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmNajit As System.Windows.Forms.ToolStripMenuItem
 
 End Class

@@ -72,12 +72,12 @@ Public Class dlgAddEdit
     ''' was right-clicked.
     ''' </summary>
     Private Sub trvKategorie_NodeMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeNodeMouseClickEventArgs) Handles trvKategorie.NodeMouseClick
-        Dim ClickedNodeX As TreeNode
+        Dim clickedNode As TreeNode
         'Ověří co je pod označeným bodem a pokud to jsou kategorie, zvýrazní ho
         With Me.trvKategorie
-            ClickedNodeX = .GetNodeAt(.PointToClient(Control.MousePosition))
-            If ClickedNodeX IsNot Nothing Then
-                .SelectedNode = ClickedNodeX
+            clickedNode = .GetNodeAt(.PointToClient(Control.MousePosition))
+            If clickedNode IsNot Nothing Then
+                .SelectedNode = clickedNode
             End If
         End With
 
@@ -95,7 +95,7 @@ Public Class dlgAddEdit
     End Sub
     Private Sub btnProchazetStranka_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnProchazetStranka.Click
         BezpecnostniLimit = Settings.LockSec
-        Dim sHodnota As Object = getFileX()
+        Dim sHodnota As String = getFileX()
         ' getFileX returns "<NULL>" when nothing is chosen, and in that case the field keeps its
         ' text.
         If sHodnota <> "<NULL>" Then
@@ -104,14 +104,14 @@ Public Class dlgAddEdit
     End Sub
     Private Sub btnProchazetUdaj1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnProchazetUdaj1.Click
         BezpecnostniLimit = Settings.LockSec
-        Dim sHodnota As Object = getFileX()
+        Dim sHodnota As String = getFileX()
         If sHodnota <> "<NULL>" Then
             txtUdaj1.Text = sHodnota
         End If
     End Sub
     Private Sub btnProchazetUdaj2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnProchazetUdaj2.Click
         BezpecnostniLimit = Settings.LockSec
-        Dim sHodnota As Object = getFileX()
+        Dim sHodnota As String = getFileX()
         If sHodnota <> "<NULL>" Then
             txtUdaj2.Text = sHodnota
         End If
@@ -285,14 +285,14 @@ Public Class dlgAddEdit
     ''' unchecked. Load calls it too when automatic generation is set.
     ''' </summary>
     Private Sub cmdGenerate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdGenerate.Click, numLen.ValueChanged, chkSYM.Click, chkLCAZ.Click, chkUCAZ.Click, chkCustom.Click, chk09.Click, chkStrongPass.Click, txtCustom.TextChanged
-        Dim cLen As Integer, vSTR As String, [CSTR] As String
+        Dim cLen As Integer, vSTR As String, noveHeslo As String
 
         ' When chkStrongPass is checked, all four sets are forced in, so vSTR is never empty and
         ' the loop repeats until SelSecurity reports 3. When it is unchecked, the loop runs
         ' exactly once, including the empty-set error path.
         Do
             vSTR = ""
-            [CSTR] = ""
+            noveHeslo = ""
 
             'kontrola jestli je vybraný checkbox
             If (chkUCAZ.CheckState = CheckState.Checked) Or (chkStrongPass.CheckState = CheckState.Checked) Then
@@ -326,9 +326,9 @@ Public Class dlgAddEdit
                 ' numLen is limited to 6..16 in the designer, so the password has 6 to 16
                 ' characters.
                 For cLen = 0 To numLen.Value - 1
-                    [CSTR] = [CSTR] & Mid(vSTR, NahodnyIndex(Len(vSTR)) + 1, 1)
+                    noveHeslo = noveHeslo & Mid(vSTR, NahodnyIndex(Len(vSTR)) + 1, 1)
                 Next
-                txtPassword.SelPassword = [CSTR]
+                txtPassword.SelPassword = noveHeslo
             End If
         Loop Until txtPassword.SelSecurity = 3 Or chkStrongPass.CheckState = CheckState.Unchecked
     End Sub
@@ -358,7 +358,7 @@ Public Class dlgAddEdit
     End Sub
     Private Sub dlgAddEdit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Call AktualizaceKategoriefrmAddEdit(Me)
-        Dim vDatum As Date, ex As Exception
+        Dim ex As Exception
         ' AddEdit 1 adds a new record, and 2 edits cColHesla(Polozka).
         If AddEdit = 1 Then
             If Settings.GeneratePasswordAutomaticaly Then Call cmdGenerate_Click(sender, e)
@@ -396,16 +396,14 @@ Public Class dlgAddEdit
             Else 'Neomezena platnost
                 chbOmezenaPlatnost.Checked = False
                 dtpPlatnostDo.Enabled = False
-                vDatum = Date.Now.Date
-                dtpPlatnostDo.Value = Date.FromBinary(vDatum.AddDays(1).Date.ToBinary)
+                dtpPlatnostDo.Value = Date.Now.Date.AddDays(1)
                 dtpPlatnostDo.MinDate = dtpPlatnostDo.Value
             End If
             ' Exit Sub skips the default below, which would overwrite the loaded date and MinDate.
             Exit Sub
         End If
         ' The default is tomorrow, the earliest date that dtpPlatnostDo_Validating accepts.
-        vDatum = Date.Now.Date
-        dtpPlatnostDo.Value = Date.FromBinary(vDatum.AddDays(1).Date.ToBinary)
+        dtpPlatnostDo.Value = Date.Now.Date.AddDays(1)
         dtpPlatnostDo.MinDate = dtpPlatnostDo.Value
     End Sub
     ''' <summary>
@@ -431,13 +429,13 @@ Public Class dlgAddEdit
         ' Only direct children of the form are checked. All five validated controls are direct
         ' children, but a control inside grpTvorbaHesla would be skipped. They are copied first:
         ' Mono's GetError adds a control to the form for each control it is asked about.
-        For Each CHLadam As Object In Me.Controls.Cast(Of Control)().ToArray()
-            If ErrorProvider.GetError(CHLadam) <> "" Then
+        For Each ovladac As Control In Me.Controls.Cast(Of Control)().ToArray()
+            If ErrorProvider.GetError(ovladac) <> "" Then
                 MessageBox.Show("Neopravili jste všechny chybné údaje." & vbCrLf & vbCrLf & "Opravte všechny chyby.", "Password.NET", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 ChybneUdaje = True
                 Exit For
             End If
-        Next CHLadam
+        Next ovladac
         If ChybneUdaje = False Then
             If AddEdit = 2 Then
                 ' In edit mode the old record leaves cColHesla before the duplicate scan, so it
@@ -451,14 +449,14 @@ Public Class dlgAddEdit
 ' After a new description is accepted, the scan restarts from the first record, because the new
 ' text may match an entry that was already passed.
 Overeni:
-            Dim failPopis As String, failKategorie As String
+            Dim popisZaznamu As String, kategorieZaznamu As String
             Dim maxPoc As Short = cColHesla.Count
             For i As Short = 1 To maxPoc
-                failPopis = cColHesla(i).popis
-                failKategorie = cColHesla(i).typ
+                popisZaznamu = cColHesla(i).popis
+                kategorieZaznamu = cColHesla(i).typ
                 ' A duplicate means the same description in the same category path. Login, server
                 ' and the other fields are not compared.
-                If (txtPopis.Text = failPopis) And (txtKategorie.Text = failKategorie) Then
+                If (txtPopis.Text = popisZaznamu) And (txtKategorie.Text = kategorieZaznamu) Then
                     If MessageBox.Show("Záznam " & _
                                        cColHesla(i).typ & " - " & _
                                        cColHesla(i).popis & " již existuje. Program podporuje záznamy se stejným popisem ve stejné kategorii, ale pro Vás může být težší najít hledaný záznam." & vbCrLf & vbCrLf & _

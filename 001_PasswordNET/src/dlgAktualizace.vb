@@ -101,34 +101,34 @@ Public Class dlgAktualizace
     Function DownloadFile(ByVal VerzeStahnuta As String, ByRef PocetStahnutychSouboru As Short) As Boolean
         Const PRIV_RET_SIZE As Integer = 500
         Dim PRIV_RET As StringBuilder = New StringBuilder(PRIV_RET_SIZE)
-        Dim xSHW As String = Space(255)
+        Dim AktualniVerze As String
         GetPrivateProfileString("Password.NET", "AktualniVerze", "", PRIV_RET, PRIV_RET.Capacity(), Application.StartupPath & "\Updates\Password.NET Update.ini")
-        xSHW = PRIV_RET.ToString
+        AktualniVerze = PRIV_RET.ToString
         Dim Verze As String
         If VerzeStahnuta = "0" Then
             Verze = My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor & "." & My.Application.Info.Version.Build & "." & My.Application.Info.Version.Revision
         Else
             Verze = VerzeStahnuta
         End If
-        Dim PocetSouboru As String = Space(255)
+        Dim AdresaServeru As String
         GetPrivateProfileString("Password.NET", "Server1", "", PRIV_RET, PRIV_RET.Capacity(), Application.StartupPath & "\Updates\Password.NET Update.ini")
-        PocetSouboru = PRIV_RET.ToString
-        If Not xSHW = Verze Then
-            Dim PocetSou As Byte = GetPrivateProfileInt(Verze, "PocetSouboru", 0, Application.StartupPath & "\Updates\Password.NET Update.ini")
-            If Not PocetSou = 0 Then
+        AdresaServeru = PRIV_RET.ToString
+        If Not AktualniVerze = Verze Then
+            Dim PocetSouboru As Byte = GetPrivateProfileInt(Verze, "PocetSouboru", 0, Application.StartupPath & "\Updates\Password.NET Update.ini")
+            If Not PocetSouboru = 0 Then
                 Dim t As Byte
-                For t = 1 To PocetSou
+                For t = 1 To PocetSouboru
                     GetPrivateProfileString(Verze, "File" & t & "O", "", PRIV_RET, PRIV_RET.Capacity(), Application.StartupPath & "\Updates\Password.NET Update.ini")
                     Dim SourcePath As String = PRIV_RET.ToString
                     GetPrivateProfileString(Verze, "File" & t & "K", "", PRIV_RET, PRIV_RET.Capacity(), Application.StartupPath & "\Updates\Password.NET Update.ini")
                     Dim Filename As String = PRIV_RET.ToString
                     ' Only a downloaded file is counted; the result is True once any file came.
-                    Dim Stazeno As Boolean = DownloadFile(PocetSouboru, prb1, SourcePath, Filename)
+                    Dim Stazeno As Boolean = DownloadFile(AdresaServeru, prb1, SourcePath, Filename)
                     If Stazeno Then PocetStahnutychSouboru += 1
                     DownloadFile = DownloadFile Or Stazeno
                 Next
             End If
-            Dim NovaVerze As String = Space(255)
+            Dim NovaVerze As String
             GetPrivateProfileString(Verze, "DalsiVerze", "0", PRIV_RET, PRIV_RET.Capacity(), Application.StartupPath & "\Updates\Password.NET Update.ini")
             NovaVerze = PRIV_RET.ToString
             If Not NovaVerze = "0" Then

@@ -72,7 +72,7 @@ Public Class dlgSendLicenceData
         'Zbytek výstupu potřebNÝ
         xmlDoc.Flush()
 
-        Dim ascii As System.Text.Encoding = System.Text.Encoding.GetEncoding("windows-1250")
+        Dim kodovani As System.Text.Encoding = System.Text.Encoding.GetEncoding("windows-1250")
         Dim stream As New System.IO.BinaryReader(ms)
         Dim data() As Byte = stream.ReadBytes(CInt(stream.BaseStream.Length))
 
@@ -90,7 +90,7 @@ Public Class dlgSendLicenceData
         Dim uncryptedblok As String = ""
         Dim rawblok(bufferSize - 1) As Byte
         Dim encryptedblok() As Byte
-        Dim encryptedhexstr As String
+        Dim encryptedbase64str As String
         Dim encryptedvsstr As String = ""
 
         Try
@@ -99,7 +99,7 @@ Public Class dlgSendLicenceData
                 rawblok = stream.ReadBytes(bufferSize)                          ' Načtení streamu
                 ' The windows-1250 text is used only to test for an empty read; the bytes
                 ' encrypted stay UTF-8.
-                uncryptedblok = ascii.GetString(rawblok)                        ' Překlad 32bytů na string
+                uncryptedblok = kodovani.GetString(rawblok)                        ' Překlad 32bytů na string
                 ' False selects PKCS#1 v1.5 padding rather than OAEP, so the receiving side must
                 ' decrypt with the same padding. The padding is random, so the same input gives
                 ' different text on every call.
@@ -107,11 +107,11 @@ Public Class dlgSendLicenceData
                 ' Each Base64 block has the same length, since RSA output always has the size of
                 ' the modulus. Blocks are joined with no separator, so the receiver splits by that
                 ' fixed length.
-                encryptedhexstr = Convert.ToBase64String(encryptedblok)         ' Převod šifrovaného bloku do Base64
+                encryptedbase64str = Convert.ToBase64String(encryptedblok)         ' Převod šifrovaného bloku do Base64
                 ' Lets queued UI messages run between blocks, so the form can handle clicks before
                 ' Vystup returns.
                 Application.DoEvents()                                          ' Provedení událostí
-                encryptedvsstr &= encryptedhexstr                               ' Připojení k výstupu
+                encryptedvsstr &= encryptedbase64str                               ' Připojení k výstupu
 
             Loop Until (uncryptedblok = "")
 

@@ -29,7 +29,7 @@ Public Class PasswordControl
             txtPassword2.Text = value
             ' TextChanged does not fire when the value equals the current text, so the rating is
             ' refreshed explicitly.
-            ChangePasword()
+            ChangePassword()
         End Set
     End Property
     <System.ComponentModel.Description("Vrací bezpečnost hesla."), _
@@ -98,7 +98,7 @@ Public Class PasswordControl
 
             ShowPassword = value
             ' Re-rate after the layout change so the label shows the current state.
-            ChangePasword()
+            ChangePassword()
         End Set
     End Property
 #End Region
@@ -155,9 +155,9 @@ Public Class PasswordControl
 
 #Region "form change"
     Private Sub txtPassword1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPassword1.TextChanged
-        ChangePasword()
+        ChangePassword()
     End Sub
-    Public Sub ChangePasword()
+    Public Sub ChangePassword()
         Dim mPower As Color = Power(Security)
         ' Power runs first, so Security holds the rating even when fewer than 6 characters hide
         ' it.

@@ -14,7 +14,7 @@ Public Class dlgTipOfTheDay
         Me.Close()
     End Sub
 
-    Private Sub dlgUpozorneni_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub dlgTipOfTheDay_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Greys out Close (SC_CLOSE) in the window's system menu, leaving OK as the way to close
         ' the dialog so the setting is saved and the timer reset.
         EnableMenuItem(GetSystemMenu(Me.Handle, 0), SC_CLOSE, MF_GRAYED)

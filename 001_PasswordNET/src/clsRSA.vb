@@ -94,11 +94,6 @@ Public Class clsRSA
         Dim int1 As Integer = 0
         Dim int2 As Integer = 0
         Dim int3 As Integer = 0
-        Dim intMax As Integer = SaveFile.Length
-
-        If saveZasifrovany.Length > intMax Then
-            intMax = saveZasifrovany.Length
-        End If
 
         ReDim DESEncrypt(SaveFile.Length + saveZasifrovany.Length)
 
@@ -182,7 +177,7 @@ Public Class clsRSA
 
         Do While a < data.Length - 2
             a = a + 1
-            Dim b As Char = CChar(data(a))
+            Dim b As Char = data(a)
             If b.ToString = "=" Then
                 Dim position As Integer = a + 1
                 If Klic = 1 Then

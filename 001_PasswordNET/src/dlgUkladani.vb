@@ -75,7 +75,6 @@ Public Class dlgUkladani
         frmHesla.prbPrubeh.Value = 50
         frmHesla.lblStav.Text = "Tvoření šifry"
         Dim RSAKeyInfo As String
-        Dim RSAPublicKey As String
         Dim keySize As Integer
         If rdbZakladni.Checked = True Then
             keySize = 1024
@@ -91,7 +90,6 @@ Public Class dlgUkladani
         frmHesla.prbPrubeh.Value = 100
         frmHesla.lblStav.Text = ""
         RSAKeyInfo = rsaObj.ToXmlString(True)
-        RSAPublicKey = rsaObj.ToXmlString(False)
 
         Dim loadKey As New XmlDocument()
         loadKey.LoadXml(RSAKeyInfo)

@@ -373,7 +373,7 @@ Module Module1
 
     End Sub
 
-#Region "Načtení souboru ze souboru XML"
+#Region "Název záložního souboru"
 
     ''' <summary>
     ''' Picks a free backup name next to the original. "Záloha - a.crpf" is used if it is absent.

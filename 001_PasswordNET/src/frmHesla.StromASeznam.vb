@@ -13,9 +13,9 @@ Partial Public Class frmHesla
 
         ' trvAktivni is a re-entrancy guard. While it is 1, any AfterSelect raised by the work
         ' below, such as ExpandKategorie touching the trees, is ignored rather than recursing.
-        If trvAktivni = 0& Then
+        If trvAktivni = 0 Then
 
-            trvAktivni = 1&
+            trvAktivni = 1
 
             ' User activity restarts BezpecnostniLimit from Settings.LockSec. The same reset runs
             ' in the list handlers.
@@ -36,7 +36,7 @@ Partial Public Class frmHesla
 
             End If
 
-            trvAktivni = 0&
+            trvAktivni = 0
 
         End If
 
@@ -44,21 +44,17 @@ Partial Public Class frmHesla
 
     Private Sub trvKategorie_NodeMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeNodeMouseClickEventArgs) Handles trvKategorie.NodeMouseClick
 
-        With cmsKategorie
+        With trvKategorie
 
-            With trvKategorie
+            ' TreeView does not move SelectedNode on right-click. Selecting the node under the
+            ' cursor makes cmsKategorie act on the clicked category.
+            Dim clickedNode As TreeNode = .GetNodeAt(.PointToClient(MousePosition))
 
-                ' TreeView does not move SelectedNode on right-click. Selecting the node under the
-                ' cursor makes cmsKategorie act on the clicked category.
-                Dim clickedNode As TreeNode = .GetNodeAt(.PointToClient(MousePosition))
+            If Not clickedNode Is Nothing Then
 
-                If Not clickedNode Is Nothing Then
+                .SelectedNode = clickedNode
 
-                    .SelectedNode = clickedNode
-
-                End If
-
-            End With
+            End If
 
         End With
 
@@ -75,7 +71,7 @@ Partial Public Class frmHesla
             Dim cID As String = CType(lvwZaznamy.SelectedItems(0).Tag, String)
 
             ' cColHesla is indexed from 1 to Count inclusive.
-            For lLoop As Int16 = CType(1, Int16) To CType(cColHesla.Count, Int16)
+            For lLoop As Int16 = 1 To cColHesla.Count
 
                 ' Both the shown description and the ID kept in the item's Tag must match, so
                 ' records with the same description are still told apart.

@@ -291,33 +291,33 @@ Partial Public Class frmHesla
             ' instead of rerunning the search.
             ZobrazitNajitClick = False
 
-            Dim VybranodUIhodnota As String
+            Dim popisZaznamu As String
 
             lvwZaznamy.Items.Clear()
 
-            For lngIndex1 As Short = 1 To cColHesla.Count
-                VybranodUIhodnota = cColHesla(lngIndex1).popis
+            For index As Short = 1 To cColHesla.Count
+                popisZaznamu = cColHesla(index).popis
                 Try
-                    Dim Zaznamy As New ListViewItem(VybranodUIhodnota)
+                    Dim Zaznamy As New ListViewItem(popisZaznamu)
                     ' A PlatnostDo of 0 means the record has no expiry date, so the record is left
                     ' out of this list.
-                    If cColHesla(lngIndex1).PlatnostDo <> 0 Then
+                    If cColHesla(index).PlatnostDo <> 0 Then
                         Zaznamy.ImageIndex = 0
                         Try
-                            Zaznamy.Tag = cColHesla(lngIndex1).ID
-                            Zaznamy.SubItems.Add(cColHesla(lngIndex1).stranka)
-                            Zaznamy.SubItems.Add(cColHesla(lngIndex1).login)
-                            Zaznamy.SubItems.Add(TvorbaHesla(cColHesla(lngIndex1).password))
-                            Zaznamy.SubItems.Add(cColHesla(lngIndex1).udaj1)
-                            Zaznamy.SubItems.Add(cColHesla(lngIndex1).udaj2)
-                            If cColHesla(lngIndex1).platnostdo = 0 Then
+                            Zaznamy.Tag = cColHesla(index).ID
+                            Zaznamy.SubItems.Add(cColHesla(index).stranka)
+                            Zaznamy.SubItems.Add(cColHesla(index).login)
+                            Zaznamy.SubItems.Add(TvorbaHesla(cColHesla(index).password))
+                            Zaznamy.SubItems.Add(cColHesla(index).udaj1)
+                            Zaznamy.SubItems.Add(cColHesla(index).udaj2)
+                            If cColHesla(index).platnostdo = 0 Then
                                 Zaznamy.SubItems.Add("")
                             Else
                                 ' PlatnostDo holds a Date.ToBinary value, so Date.FromBinary is
                                 ' needed to turn it back into a date.
-                                Zaznamy.SubItems.Add(Date.FromBinary(cColHesla(lngIndex1).platnostdo))
+                                Zaznamy.SubItems.Add(Date.FromBinary(cColHesla(index).platnostdo))
                             End If
-                            Dim PlatnostDoVypsani As Date = Date.FromBinary(cColHesla(lngIndex1).PlatnostDo)
+                            Dim PlatnostDoVypsani As Date = Date.FromBinary(cColHesla(index).PlatnostDo)
                             ' The list holds only records that are expired or close to expiry. A
                             ' record is red when its expiry date is today or earlier. Midnight
                             ' today is the cutoff, so an expiry later today that has a time part

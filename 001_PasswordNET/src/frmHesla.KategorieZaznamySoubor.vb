@@ -9,7 +9,7 @@ Partial Public Class frmHesla
 
 #End Region
 
-#Region "Kategoie trvalé"
+#Region "Kategorie trvalé"
 
     Private Sub tsmPrejmenovatK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _
        tsmKategoriePrejmenovatK.Click, _
